@@ -1,0 +1,18 @@
+Namespace UserControls.ObjectTree
+
+    Public Class ViewNode
+        Inherits Node
+        Private _datatable As DataTable
+
+        ''' <summary>
+        ''' Unlike tables and procedures, the text is the raw Name without FixName.
+        ''' </summary>
+        Public Overrides Sub Populate()
+            Me.Text = Name
+            Me.ImageKey = "View"
+            Me.SelectedImageKey = "View"
+
+            MakeHighlight()
+        End Sub
+    End Class
+End Namespace
