@@ -88,6 +88,10 @@ Public Class frmConnectionStringEdit
         InitializeComponent()
         AddHandler Me.Shown, AddressOf frmConnectionStringEdit_Shown
     End Sub
+    Private Sub frmConnectionStringEdit_Shown(ByVal sender As Object, ByVal e As EventArgs)
+        ' An edited connection loaded the remembered servers in the ConnectionString setter.
+        If _ConnectionString = String.Empty Then cmbDatasource.LoadData()
+    End Sub
     Private Sub frmEditConnectionString_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
     End Sub
     Private Sub btnApply_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click

@@ -69,6 +69,11 @@ Public Class HintToolStripStatusLabel
 
     Private Delegate Sub dlgSetText(ByVal txt As String) 'set the text of the status label '
     Private Sub SetText(ByVal txt As String)
+        ' The timer ticks on a thread of its own, so the text is set on the status strip's thread.
+        If Me.Parent IsNot Nothing AndAlso Me.Parent.InvokeRequired Then
+            Me.Parent.Invoke(New dlgSetText(AddressOf SetText), txt)
+            Return
+        End If
         Me.Text = txt
     End Sub
 
