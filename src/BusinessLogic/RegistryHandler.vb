@@ -24,6 +24,13 @@ Public Class RegistryHandler
         Return Registry.CurrentUser.CreateSubKey(KeyPath(keyName, subKey))
     End Function
 
+    ''' <summary>
+    ''' Deletes the KeyName's key with all below it, if it is there.
+    ''' </summary>
+    Public Shared Sub DeleteSubKey(ByVal keyName As KeyNames)
+        Registry.CurrentUser.DeleteSubKeyTree(KeyPath(keyName, ""), False)
+    End Sub
+
     Private Shared Function KeyPath(ByVal keyName As KeyNames, ByVal subKey As String) As String
         Dim path As String = RootPath
         If keyName <> KeyNames.Root Then path &= "\" & keyName.ToString

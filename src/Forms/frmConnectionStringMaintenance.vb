@@ -36,14 +36,13 @@ Public Class frmConnectionStringMaintenance
     Private Sub RefreshForm()
         dgvConnectionStrings.DataSource = ConnectionStringCollection.GetAllConnectionStrings()
         ' Columns are addressed by position, so these indexes depend on the order and count of the
-        ' columns generated from the bound definitions.
+        ' columns generated from the bound definitions. A width below the column's minimum throws,
+        ' so hidden columns keep theirs.
         dgvConnectionStrings.Columns(0).Width = 200
         dgvConnectionStrings.Columns(1).Width = 200
-        dgvConnectionStrings.Columns(2).Width = 0
         dgvConnectionStrings.Columns(2).Visible = False
         dgvConnectionStrings.Columns(3).Width = 50
         dgvConnectionStrings.Columns(3).HeaderText = "Color"
-        dgvConnectionStrings.Columns(4).Width = 0
         dgvConnectionStrings.Columns(4).Visible = False
     End Sub
 
@@ -62,6 +61,21 @@ Public Class frmConnectionStringMaintenance
             ' disappears.
             Dim definition As ConnectionStringDefinition = CType(dgvConnectionStrings.CurrentRow.DataBoundItem, ConnectionStringDefinition)
             ConnectionStringCollection.DataRemove(definition)
+            RefreshForm()
+        End If
+    End Sub
+
+    Private Sub btnEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEdit.Click
+        If dgvConnectionStrings.CurrentRow Is Nothing Then
+            Exit Sub
+        End If
+        Dim definition As ConnectionStringDefinition = CType(dgvConnectionStrings.CurrentRow.DataBoundItem, ConnectionStringDefinition)
+        Dim frmConnectionStringEdit As New frmConnectionStringEdit
+        frmConnectionStringEdit.ConnectionString = definition.ConnectionString
+        frmConnectionStringEdit.Color = definition.Color
+        ' Only an OK result replaces the definition.
+        If frmConnectionStringEdit.ShowDialog() = DialogResult.OK Then
+            ConnectionStringCollection.DataEdit(definition, New ConnectionStringDefinition(frmConnectionStringEdit.ConnectionString(True), frmConnectionStringEdit.Color))
             RefreshForm()
         End If
     End Sub

@@ -98,14 +98,14 @@ Public Class frmCriteriaDefinition
         SearchCriteria.RemoveCriteria(dgvCriteria.CurrentRow.DataBoundItem)
 
         dgvCriteria.DataSource = Nothing
-        dgvCriteria.DataSource = SearchCriteria
+        dgvCriteria.DataSource = SearchCriteria.CriteriaCollection
     End Sub
 
     Private Sub btnClearAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearAll.Click
         SearchCriteria.ClearAll()
 
         dgvCriteria.DataSource = Nothing
-        dgvCriteria.DataSource = SearchCriteria
+        dgvCriteria.DataSource = SearchCriteria.CriteriaCollection
     End Sub
 End Class
 End Namespace

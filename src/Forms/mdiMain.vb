@@ -55,7 +55,7 @@ Namespace Forms
 
             ' DefaultButton2 makes No the default answer.
             If MsgBox("This process will clear all the connection strings and user settings from the system." & vbNewLine & "Are you sure you want to continue?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Warning!") = MsgBoxResult.Yes Then
-
+                ClearHistory()
             Else
 
             End If
@@ -166,6 +166,16 @@ Namespace Forms
             If ApplicationDeployment.IsNetworkDeployed Then SettingManager.SetSoftwareVersion(My.Application.Deployment.CurrentVersion.ToString)
         End Sub
 
+        ''' <summary>
+        ''' Deletes the saved connection strings, the recent lists and the options. The registration
+        ''' values in the root key stay.
+        ''' </summary>
+        Private Sub ClearHistory()
+            RegistryHandler.DeleteSubKey(RegistryHandler.KeyNames.ConnectionStrings)
+            RegistryHandler.DeleteSubKey(RegistryHandler.KeyNames.RecentList)
+            RegistryHandler.DeleteSubKey(RegistryHandler.KeyNames.Options)
+        End Sub
+
         Private Sub m_MdiClient_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles m_MdiClient.Paint
             'draw the picture in the MdiClient:
             DrawPicture(e.Graphics)
@@ -211,12 +221,11 @@ Namespace Forms
         End Sub
 
         ''' <summary>
-        ''' Clearing the active child first makes the second call a real change of active child
-        ''' rather than a repeat of the current one, so the form re-runs activation for the sender
-        ''' after its caption changed.
+        ''' The form re-runs activation for the sender after its caption changed. Clearing the active
+        ''' child first with ActivateMdiChild(Nothing) fails under Mono, whose Windows list takes the
+        ''' new caption when it opens.
         ''' </summary>
         Private Sub Form_TextChanged(ByVal sender As Form, ByVal e As EventArgs)
-            ActivateMdiChild(Nothing)
             ActivateMdiChild(sender)
         End Sub
 

@@ -65,5 +65,10 @@ Public Class SqlTabPage
     End Property
 
 
+    Private Sub _QueryContainer_CloseRequest() Handles _QueryContainer.CloseRequest
+        ' Escape closes the page, as the container's Close menu does.
+        If TypeOf Me.Parent Is TabControl Then DirectCast(Me.Parent, TabControl).TabPages.Remove(Me)
+    End Sub
+
 End Class
 End Namespace
