@@ -62,4 +62,7 @@ CREATE USER IF NOT EXISTS 'sa'@'localhost' IDENTIFIED BY 'FieldFinder1';
 CREATE USER IF NOT EXISTS 'sa'@'127.0.0.1' IDENTIFIED BY 'FieldFinder1';
 GRANT ALL PRIVILEGES ON SampleShop.* TO 'sa'@'localhost';
 GRANT ALL PRIVILEGES ON SampleShop.* TO 'sa'@'127.0.0.1';
+-- INFORMATION_SCHEMA.ROUTINES shows a routine's definition to those who may read mysql.proc.
+GRANT SELECT ON mysql.proc TO 'sa'@'localhost';
+GRANT SELECT ON mysql.proc TO 'sa'@'127.0.0.1';
 FLUSH PRIVILEGES;
