@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Installs what is missing, starts Xvfb, MariaDB and the SQL Server stand-in, builds, and runs the
 # tests under Mono with an empty registry (HOME in a new temporary folder).
-set -eu
+set -eu -o pipefail
 cd "$(dirname "$0")"
 
 need=""

@@ -25,6 +25,7 @@ Public Class NavigatorTests
             Assert.Equal("Orders,Products", NodeNames(navigator.ObjectExplorer.Nodes(0).Nodes))
             Dim recent As Microsoft.Win32.RegistryKey = RegistryHandler.CreateSubKey(RegistryHandler.KeyNames.RecentList, "cmbSearchText")
             Assert.Equal({"product"}, recent.GetValueNames().Select(Function(n) recent.GetValue(n)))
+            DisposeChildren(main)
         End Using
     End Sub
 
@@ -41,6 +42,7 @@ Public Class NavigatorTests
             Assert.Equal("SELECT TOP 100 * FROM Customers", page.ContentText.Trim)
             Dim container As QueryContainer = CType(page.Controls(0), QueryContainer)
             Assert.Equal("Table Count = 1 ; Table(00) Rows = 3", container.lsslRecordCount.Text)
+            DisposeChildren(main)
         End Using
     End Sub
 
@@ -63,6 +65,7 @@ Public Class NavigatorTests
             Assert.Equal(RichTextTabPage.Syntaxes.VBNET, code.Syntax)
             Assert.Contains("dc = New DataColumn(""Comment"") : dc.DataType = GetType(String)", code.ContentText)
             Assert.Equal(2, navigator.tcPages.TabCount)
+            DisposeChildren(main)
         End Using
     End Sub
 
@@ -79,6 +82,7 @@ Public Class NavigatorTests
             Dim grid As DataGridView = main.MdiChildren.SelectMany(Function(f) f.Controls.OfType(Of DataGridView)()).Single()
             Dim rows As DataTable = CType(grid.DataSource, DataTable)
             Assert.Equal("Blue Teapot", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r("ProductName"))))
+            DisposeChildren(main)
         End Using
     End Sub
 

@@ -4,23 +4,18 @@ Imports UIControls.TextEditor.Document
 ''' A query page, as CommonFunctions.AddQueryPage opens it in a navigator's tab control.
 ''' </summary>
 Public Class QueryPageTests
-    Implements IDisposable
 
-    Private ReadOnly _Form As New Form
-    Private ReadOnly _Pages As New TabControl
-
-    Public Sub New()
-        _Pages.Dock = DockStyle.Fill
-        _Form.Controls.Add(_Pages)
-        _Form.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-    End Sub
-
-    Private Function OpenPage(ByVal query As String, ByVal run As Boolean) As QueryContainer
-        CommonFunctions.AddQueryPage(query, _Pages, ConnectionString, run)
-        Return CType(_Pages.SelectedTab.Controls(0), QueryContainer)
+    ''' <summary>
+    ''' A shown form whose tab control holds the new page; the test disposes the form itself.
+    ''' </summary>
+    Private Shared Function OpenPage(ByVal query As String, ByVal run As Boolean) As QueryContainer
+        Dim frm As New Form
+        Dim pages As New TabControl
+        pages.Dock = DockStyle.Fill
+        frm.Controls.Add(pages)
+        frm.Show()
+        CommonFunctions.AddQueryPage(query, pages, ConnectionString, run)
+        Return CType(pages.SelectedTab.Controls(0), QueryContainer)
     End Function
 
     Private Shared Function Marked(ByVal container As QueryContainer) As String
@@ -30,42 +25,51 @@ Public Class QueryPageTests
     <Fact>
     Public Sub RunShowsTheRowsOrTheServersError()
         Dim container As QueryContainer = OpenPage("SELECT * FROM Products WHERE Price > 5", True)
-        Assert.Equal("Table Count = 1 ; Table(00) Rows = 2", container.lsslRecordCount.Text)
-        Assert.Same(container.tcResult.SelectedTab, container.tcResult.TabPages(0))
-        Assert.False(container.SplitContainer1.Panel2Collapsed)
+        Using container.FindForm()
+            Assert.Equal("Table Count = 1 ; Table(00) Rows = 2", container.lsslRecordCount.Text)
+            Assert.Same(container.tcResult.SelectedTab, container.tcResult.TabPages(0))
+            Assert.False(container.SplitContainer1.Panel2Collapsed)
 
-        container.Text = "SELECT * FROM NoSuchTable"
-        container.tsmiRunQuery.PerformClick()
-        Assert.Equal("Error", container.tcResult.SelectedTab.Text)
-        Assert.Contains("NoSuchTable", container.tcResult.SelectedTab.Controls(0).Text)
-        Assert.Equal("Table Count = 0", container.lsslRecordCount.Text)
+            container.Text = "SELECT * FROM NoSuchTable"
+            container.tsmiRunQuery.PerformClick()
+            Assert.Equal("Error", container.tcResult.SelectedTab.Text)
+            Assert.Contains("NoSuchTable", container.tcResult.SelectedTab.Controls(0).Text)
+            Assert.Equal("Table Count = 0", container.lsslRecordCount.Text)
+        End Using
     End Sub
 
     <Fact>
     Public Sub FindNextPreviousAndHighlightMarkTheText()
         Dim container As QueryContainer = OpenPage("select a from b where a = 1 and a > 0", False)
-        container.tssSearchText.Text = "a"
-        container.tsbSearchNext.PerformClick()
-        Assert.Equal("7+1", Marked(container))
-        container.tsbSearchNext.PerformClick()
-        Assert.Equal("22+1", Marked(container))
-        container.tsbSearchPrevious.PerformClick()
-        Assert.Equal("22+1", Marked(container))
-        container.tsbSearchPrevious.PerformClick()
-        Assert.Equal("7+1", Marked(container))
-        container.tsbHighlightAll.PerformClick()
-        Assert.Equal("7+1,7+1,22+1,28+1,32+1", Marked(container))
+        Using container.FindForm()
+            container.tssSearchText.Text = "a"
+            container.tsbSearchNext.PerformClick()
+            Assert.Equal("7+1", Marked(container))
+            container.tsbSearchNext.PerformClick()
+            Assert.Equal("22+1", Marked(container))
+            container.tsbSearchPrevious.PerformClick()
+            Assert.Equal("22+1", Marked(container))
+            container.tsbSearchPrevious.PerformClick()
+            Assert.Equal("7+1", Marked(container))
+            container.tsbHighlightAll.PerformClick()
+            Assert.Equal("7+1,7+1,22+1,28+1,32+1", Marked(container))
 
-        container.HighlightText("where;1")
-        Assert.Equal("16+5,26+1", Marked(container))
-        Assert.Equal("1", container.tssSearchText.Text)
+            container.HighlightText("where;1")
+            Assert.Equal("16+5,26+1", Marked(container))
+            Assert.Equal("1", container.tssSearchText.Text)
+        End Using
     End Sub
 
     <Fact>
     Public Sub EscapeClosesThePage()
         Dim container As QueryContainer = OpenPage("SELECT 1", True)
-        Raise(container, "grd_KeyDown", New KeyEventArgs(Keys.Escape))
-        Assert.Equal(0, _Pages.TabCount)
+        Dim page As Control = container.Parent
+        Dim pages As TabControl = CType(page.Parent, TabControl)
+        Using container.FindForm()
+            Raise(container, "grd_KeyDown", New KeyEventArgs(Keys.Escape))
+            Assert.Equal(0, pages.TabCount)
+            page.Dispose()
+        End Using
     End Sub
 
 End Class

@@ -68,4 +68,14 @@ Public Module TestDatabase
         Return navigator
     End Function
 
+    ''' <summary>
+    ''' Mono finalizes an undisposed query page's tool strips on a thread of its own, where they
+    ''' fail: the tests dispose the windows they open.
+    ''' </summary>
+    Public Sub DisposeChildren(ByVal main As Form)
+        For Each child As Form In main.MdiChildren
+            child.Dispose()
+        Next
+    End Sub
+
 End Module
