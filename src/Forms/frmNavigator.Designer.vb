@@ -57,7 +57,8 @@ Partial Class frmNavigator
         Me.SplitContainer1.Name = "SplitContainer1"
         Me.SplitContainer1.Panel1.Controls.Add(Me.ObjectExplorer)
         Me.SplitContainer1.Panel2.Controls.Add(Me.tcPages)
-        Me.SplitContainer1.SplitterDistance = 300
+        Me.SplitContainer1.Size = New System.Drawing.Size(760, 220)
+        Me.SplitContainer1.SplitterDistance = 250
         Me.SplitContainer1.TabIndex = 1
         '
         'ObjectExplorer
@@ -111,7 +112,7 @@ Partial Class frmNavigator
         '
         'frmNavigator
         '
-        Me.ClientSize = New System.Drawing.Size(900, 600)
+        Me.ClientSize = New System.Drawing.Size(760, 330)
         Me.Controls.Add(Me.SplitContainer1)
         Me.Controls.Add(Me.SearchPanel)
         Me.Controls.Add(Me.StatusStrip1)

@@ -72,11 +72,6 @@ Public Class frmNavigator
         Search()
     End Sub
 
-    Private Sub ObjectExplorer_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles ObjectExplorer.NodeMouseClick
-        ' A right click selects the node whose menu opens.
-        If e.Button = MouseButtons.Right Then ObjectExplorer.SelectedNode = e.Node
-    End Sub
-
 #End Region
 
 #Region "Methods"
@@ -142,7 +137,10 @@ Public Class frmNavigator
     ''' Only the items that TemplateCollection holds for the selected kind of node are shown.
     ''' </summary>
     Private Sub cmsNode_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsNode.Opening
-        Dim oNode As TreeNode = ObjectExplorer.SelectedNode
+        ' A right click selects the node whose menu opens.
+        Dim oNode As TreeNode = ObjectExplorer.GetNodeAt(ObjectExplorer.PointToClient(Control.MousePosition))
+        If oNode IsNot Nothing Then ObjectExplorer.SelectedNode = oNode
+        oNode = ObjectExplorer.SelectedNode
         Dim isTable As Boolean = TypeOf oNode Is TableNode
         Dim isProcedure As Boolean = TypeOf oNode Is ProcedureNode
         Dim isFunction As Boolean = TypeOf oNode Is FunctionNode

@@ -161,7 +161,6 @@ Partial Class mdiMain
         '
         Me.mnuToolsConnectionStrings.Image = CType(resources.GetObject("mnuToolsConnectionStrings.Image"), System.Drawing.Image)
         Me.mnuToolsConnectionStrings.Name = "mnuToolsConnectionStrings"
-        Me.mnuToolsConnectionStrings.ShortcutKeys = System.Windows.Forms.Keys.F4
         Me.mnuToolsConnectionStrings.Size = New System.Drawing.Size(226, 24)
         Me.mnuToolsConnectionStrings.Text = "Connection Strings"
         '
