@@ -140,6 +140,7 @@ Public Class TdsSession
                 cmd.ExecuteNonQuery()
             End Using
         Catch ex As MySqlException
+            Console.Error.WriteLine("Login refused for '" & userName & "': " & ex.Message)
             w.Error(18456, 1, 14, "Login failed for user '" & userName & "'.")
             w.Done(&H2, 0)
             Send(w.ToArray())

@@ -36,6 +36,7 @@ Namespace UIControls.TextEditor
             _Document = New Document.TextDocument(_TextBox)
             _TextArea = New TextAreaControl(_Document)
             AddHandler _TextBox.TextChanged, AddressOf TextBox_TextChanged
+            AddHandler _TextBox.HandleCreated, Sub() _TextBox.BeginInvoke(New MethodInvoker(AddressOf Paint))
         End Sub
 
         Public Overrides Property Text() As String
@@ -81,6 +82,14 @@ Namespace UIControls.TextEditor
         Public Overrides Sub Refresh()
             Paint()
             MyBase.Refresh()
+        End Sub
+
+        ''' <summary>
+        ''' A new font or a new window resets the box's colours, so they are laid again.
+        ''' </summary>
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            Paint()
         End Sub
 
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
