@@ -82,7 +82,9 @@ Public Class MemComboBox
     End Sub
     Private Sub RefrshDataSource()
         _DataSource = GetDatasource()
-        Me.AutoCompleteMode = Windows.Forms.AutoCompleteMode.SuggestAppend
+        ' Under Mono a suggestion list takes the keyboard, Enter included, from the box, so none is
+        ' shown; the remembered entries stay in the drop-down list.
+        Me.AutoCompleteMode = Windows.Forms.AutoCompleteMode.None
         Me.AutoCompleteSource = Windows.Forms.AutoCompleteSource.ListItems
         ' Clearing DataSource first forces the binding to reload the new list.
         Me.DataSource = Nothing
