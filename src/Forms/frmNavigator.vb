@@ -120,9 +120,12 @@ Public Class frmNavigator
         End If
     End Sub
 
-    Private Sub AddCodePage(ByVal title As String, ByVal code As String)
+    ''' <summary>
+    ''' Generated VB code for the selected node, in a page named after it.
+    ''' </summary>
+    Private Sub AddCodePage(ByVal code As String)
         Dim oPage As New RichTextTabPage
-        oPage.Text = title
+        oPage.Text = ObjectExplorer.SelectedNode.Name & ".vb"
         oPage.ContentText = code
         oPage.Syntax = RichTextTabPage.Syntaxes.VBNET
         tcPages.TabPages.Add(oPage)
@@ -198,23 +201,19 @@ Public Class frmNavigator
     End Sub
 
     Private Sub mnuDataSetCode_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataSetCode.Click
-        Dim name As String = ObjectExplorer.SelectedNode.Name
-        AddCodePage(name & ".vb", TemplateCollection.Tables.GenerateDatasetForTable(InitialCatalog, name, _ConnectionString))
+        AddCodePage(TemplateCollection.Tables.GenerateDatasetForTable(InitialCatalog, ObjectExplorer.SelectedNode.Name, _ConnectionString))
     End Sub
 
     Private Sub mnuDataSetCodeWithData_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDataSetCodeWithData.Click
-        Dim name As String = ObjectExplorer.SelectedNode.Name
-        AddCodePage(name & ".vb", TemplateCollection.Tables.GenerateDatasetForTableData(InitialCatalog, name, _ConnectionString))
+        AddCodePage(TemplateCollection.Tables.GenerateDatasetForTableData(InitialCatalog, ObjectExplorer.SelectedNode.Name, _ConnectionString))
     End Sub
 
     Private Sub mnuClassWithParameters_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuClassWithParameters.Click
-        Dim name As String = ObjectExplorer.SelectedNode.Name
-        AddCodePage(name & ".vb", TemplateCollection.Procedures.GenerateClassWithParameters(InitialCatalog, name, _ConnectionString))
+        AddCodePage(TemplateCollection.Procedures.GenerateClassWithParameters(InitialCatalog, ObjectExplorer.SelectedNode.Name, _ConnectionString))
     End Sub
 
     Private Sub mnuClassWithDataRow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuClassWithDataRow.Click
-        Dim name As String = ObjectExplorer.SelectedNode.Name
-        AddCodePage(name & ".vb", TemplateCollection.Procedures.GenerateClassWithDataRow(InitialCatalog, name, _ConnectionString))
+        AddCodePage(TemplateCollection.Procedures.GenerateClassWithDataRow(InitialCatalog, ObjectExplorer.SelectedNode.Name, _ConnectionString))
     End Sub
 
     ''' <summary>
