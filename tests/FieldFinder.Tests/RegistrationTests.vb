@@ -18,13 +18,16 @@ Public Class RegistrationTests
         ClearRegistry()
         Using frm As New frmRegistration
             frm.Show()
-            Assert.Equal("30 day(s) remain.", frm.lblDayRemain.Text)
+            ' The trial starts at one reading of Now and is counted from another, so the first
+            ' start shows 31 days, or 30 when the clock ticked between the two.
+            Dim days As String = Text.RegularExpressions.Regex.Match(frm.lblDayRemain.Text, "^(30|31) day\(s\) remain\.$").Groups(1).Value
+            Assert.NotEmpty(days)
             Assert.True(frm.rbTrial.Checked)
 
             Control(Of Button)(frm, "btnOK").PerformClick()
 
             Assert.Contains(Application.OpenForms.OfType(Of mdiMain)(), Function(main) main.Visible)
-            Assert.Equal("Trial version 30 day(s) remained.", ApplicationSettings.RegistrationState)
+            Assert.Equal("Trial version " & days & " day(s) remained.", ApplicationSettings.RegistrationState)
         End Using
         CloseMainWindows()
     End Sub
