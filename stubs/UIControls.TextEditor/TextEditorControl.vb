@@ -36,7 +36,7 @@ Namespace UIControls.TextEditor
             _Document = New Document.TextDocument(_TextBox)
             _TextArea = New TextAreaControl(_Document)
             AddHandler _TextBox.TextChanged, AddressOf TextBox_TextChanged
-            AddHandler _TextBox.HandleCreated, Sub() _TextBox.BeginInvoke(New MethodInvoker(AddressOf Paint))
+            AddHandler _TextBox.HandleCreated, Sub() _TextBox.BeginInvoke(New MethodInvoker(AddressOf ShowColours))
         End Sub
 
         Public Overrides Property Text() As String
@@ -76,11 +76,11 @@ Namespace UIControls.TextEditor
             Dim words As String() = New String() {}
             Keywords.TryGetValue(name, words)
             _Keywords = New HashSet(Of String)(If(words, New String() {}), StringComparer.OrdinalIgnoreCase)
-            Paint()
+            ShowColours()
         End Sub
 
         Public Overrides Sub Refresh()
-            Paint()
+            ShowColours()
             MyBase.Refresh()
         End Sub
 
@@ -89,7 +89,7 @@ Namespace UIControls.TextEditor
         ''' </summary>
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             MyBase.OnFontChanged(e)
-            Paint()
+            ShowColours()
         End Sub
 
         Protected Overrides Sub OnGotFocus(ByVal e As EventArgs)
@@ -98,14 +98,14 @@ Namespace UIControls.TextEditor
         End Sub
 
         Private Sub TextBox_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
-            Paint()
+            ShowColours()
             OnTextChanged(e)
         End Sub
 
         ''' <summary>
         ''' Colours the keywords, then lays each marker's colour behind its text.
         ''' </summary>
-        Private Sub Paint()
+        Private Sub ShowColours()
             Dim start As Integer = _TextBox.SelectionStart
             Dim length As Integer = _TextBox.SelectionLength
             Dim text As String = _TextBox.Text
