@@ -10,13 +10,17 @@ Public Class DBInformation
     Private _ConnectionString As String = String.Empty
 
     ''' <summary>
+    ''' Limits the columns C to those of base tables.
+    ''' </summary>
+    Private Const BaseTablesJoin As String = "JOIN INFORMATION_SCHEMA.TABLES T ON T.TABLE_SCHEMA = C.TABLE_SCHEMA AND T.TABLE_NAME = C.TABLE_NAME AND T.TABLE_TYPE = 'BASE TABLE' "
+
+    ''' <summary>
     ''' The columns of the base tables, with the primary key's name on its columns.
     ''' </summary>
     Private Const ColumnQuery As String =
         "SELECT C.TABLE_NAME AS Table_Name, C.COLUMN_NAME AS Column_Name, C.DATA_TYPE AS Data_Type, C.CHARACTER_MAXIMUM_LENGTH, C.NUMERIC_PRECISION, C.NUMERIC_SCALE, C.DATETIME_PRECISION, " &
         "CASE WHEN K.CONSTRAINT_NAME IS NULL THEN 0 ELSE 1 END AS IS_PRIMARYKEY, K.CONSTRAINT_NAME AS PK_Name " &
-        "FROM INFORMATION_SCHEMA.COLUMNS C " &
-        "JOIN INFORMATION_SCHEMA.TABLES T ON T.TABLE_SCHEMA = C.TABLE_SCHEMA AND T.TABLE_NAME = C.TABLE_NAME AND T.TABLE_TYPE = 'BASE TABLE' " &
+        "FROM INFORMATION_SCHEMA.COLUMNS C " & BaseTablesJoin &
         "LEFT JOIN (SELECT KU.TABLE_SCHEMA, KU.TABLE_NAME, KU.COLUMN_NAME, KU.CONSTRAINT_NAME FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS TC " &
         "JOIN INFORMATION_SCHEMA.KEY_COLUMN_USAGE KU ON KU.TABLE_SCHEMA = TC.TABLE_SCHEMA AND KU.TABLE_NAME = TC.TABLE_NAME AND KU.CONSTRAINT_NAME = TC.CONSTRAINT_NAME " &
         "WHERE TC.CONSTRAINT_TYPE = 'PRIMARY KEY') K ON K.TABLE_SCHEMA = C.TABLE_SCHEMA AND K.TABLE_NAME = C.TABLE_NAME AND K.COLUMN_NAME = C.COLUMN_NAME "
@@ -69,8 +73,7 @@ Public Class DBInformation
     ''' meeting the rules, one query per column.
     ''' </summary>
     Public Function SearchData(ByVal criteria As SearchCriteria) As DataTable
-        Dim columns As New SqlCommand("SELECT C.TABLE_NAME AS Table_Name, C.COLUMN_NAME AS Column_Name FROM INFORMATION_SCHEMA.COLUMNS C " &
-            "JOIN INFORMATION_SCHEMA.TABLES T ON T.TABLE_SCHEMA = C.TABLE_SCHEMA AND T.TABLE_NAME = C.TABLE_NAME AND T.TABLE_TYPE = 'BASE TABLE' " &
+        Dim columns As New SqlCommand("SELECT C.TABLE_NAME AS Table_Name, C.COLUMN_NAME AS Column_Name FROM INFORMATION_SCHEMA.COLUMNS C " & BaseTablesJoin &
             "WHERE C.DATA_TYPE LIKE '%char' OR C.DATA_TYPE LIKE '%text' ORDER BY C.TABLE_NAME, C.ORDINAL_POSITION")
         Dim retval As DataTable = Query(columns)
         Dim found As DataTable = retval.Clone()
