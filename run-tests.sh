@@ -13,9 +13,13 @@ if [ -n "$need" ]; then
 fi
 
 export DISPLAY="${DISPLAY:-:99}"
-if [ ! -e "/tmp/.X11-unix/X${DISPLAY#:}" ]; then
-  Xvfb "$DISPLAY" -screen 0 1280x900x24 >/dev/null 2>&1 &
-  for _ in $(seq 1 20); do [ -e "/tmp/.X11-unix/X${DISPLAY#:}" ] && break; sleep 0.5; done
+n="${DISPLAY#:}"; n="${n%%.*}"
+# An X server runs when its lock file names a live process; a socket left behind by one that has
+# stopped does not count.
+if ! { [ -e "/tmp/.X$n-lock" ] && [ -d "/proc/$(tr -d ' ' <"/tmp/.X$n-lock")" ]; }; then
+  rm -f "/tmp/.X$n-lock" "/tmp/.X11-unix/X$n"
+  Xvfb ":$n" -screen 0 1280x900x24 >/dev/null 2>&1 &
+  for _ in $(seq 1 20); do [ -e "/tmp/.X11-unix/X$n" ] && break; sleep 0.5; done
 fi
 bash stubs/SqlServer/start.sh
 
