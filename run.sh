@@ -5,9 +5,9 @@ set -eu
 cd "$(dirname "$0")"
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  # An Xvfb runs on :99 when its lock file names a live process (a socket alone may be left over).
-  [ -e /tmp/.X99-lock ] && [ -d "/proc/$(tr -d ' ' </tmp/.X99-lock)" ] ||
-    { rm -f /tmp/.X99-lock /tmp/.X11-unix/X99; Xvfb :99 -screen 0 1280x900x24 >/dev/null 2>&1 & sleep 1; }
+  # Xvfb quits at once when a live server already holds :99, and clears what a stopped one left.
+  Xvfb :99 -screen 0 1280x900x24 >/dev/null 2>&1 &
+  sleep 1
 fi
 dotnet build src/FieldFinder.vbproj -v q -nologo
 MONO_IOMAP=all exec mono src/bin/Debug/net48/FieldFinder.exe
