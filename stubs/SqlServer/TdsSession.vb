@@ -26,7 +26,8 @@ Public Class TdsSession
                     Case &H10
                         If Not Login(payload) Then Exit Do
                     Case &H1
-                        Dim sql As String = Encoding.Unicode.GetString(payload, SkipHeaders(payload), payload.Length - SkipHeaders(payload))
+                        Dim start As Integer = SkipHeaders(payload)
+                        Dim sql As String = Encoding.Unicode.GetString(payload, start, payload.Length - start)
                         Send(Execute(sql, New List(Of MySqlParameter)))
                     Case &H3
                         Send(RunRpc(payload))
@@ -267,10 +268,10 @@ Public Class TdsSession
                     Do
                         If reader.FieldCount > 0 Then
                             anyResult = True
-                            Dim kinds As TokenWriter.ColumnKind() = w.ColumnMetadata(reader)
+                            w.ColumnMetadata(reader)
                             Dim count As Long = 0
                             While reader.Read()
-                                w.Row(reader, kinds)
+                                w.Row(reader)
                                 count += 1
                             End While
                             w.Done(&H11, count)

@@ -20,6 +20,8 @@ Public Class TokenWriter
     Private Shared ReadOnly BaseDate As New Date(1900, 1, 1)
     Private ReadOnly _Data As New IO.MemoryStream
     Private ReadOnly _Out As New IO.BinaryWriter(_Data)
+    ' The kind and scale of each column of the result set whose rows are being written.
+    Private ReadOnly _Kinds As New List(Of ColumnKind)
     Private ReadOnly _Scales As New List(Of Integer)
 
     Public Function ToArray() As Byte()
@@ -91,25 +93,25 @@ Public Class TokenWriter
     ''' Integers as INTN, decimals as DECIMALN, floating numbers as FLTN, bits as BITN, dates as
     ''' DATETIMEN, bytes as VARBINARY(MAX) and everything else as NVARCHAR(MAX), all nullable.
     ''' </summary>
-    Public Function ColumnMetadata(ByVal reader As MySqlDataReader) As ColumnKind()
-        Dim kinds(reader.FieldCount - 1) As ColumnKind
+    Public Sub ColumnMetadata(ByVal reader As MySqlDataReader)
         Dim schema = reader.GetColumnSchema()
+        _Kinds.Clear()
         _Scales.Clear()
         _Out.Write(CByte(&H81))
         _Out.Write(CUShort(reader.FieldCount))
         For i As Integer = 0 To reader.FieldCount - 1
-            kinds(i) = KindOf(reader.GetFieldType(i))
+            _Kinds.Add(KindOf(reader.GetFieldType(i)))
             _Scales.Add(If(schema(i).NumericScale, 0))
             _Out.Write(0UI)
             _Out.Write(CUShort(1))
-            Select Case kinds(i)
+            Select Case _Kinds(i)
                 Case ColumnKind.Int1, ColumnKind.Int2, ColumnKind.Int4, ColumnKind.Int8
                     _Out.Write(CByte(&H26))
-                    _Out.Write(CByte(IntSize(kinds(i))))
+                    _Out.Write(CByte(IntSize(_Kinds(i))))
                 Case ColumnKind.Bit
                     _Out.Write(New Byte() {&H68, 1})
                 Case ColumnKind.Float4, ColumnKind.Float8
-                    _Out.Write(New Byte() {&H6D, If(kinds(i) = ColumnKind.Float4, CByte(4), CByte(8))})
+                    _Out.Write(New Byte() {&H6D, If(_Kinds(i) = ColumnKind.Float4, CByte(4), CByte(8))})
                 Case ColumnKind.Decimal
                     _Out.Write(New Byte() {&H6A, 17, 38, CByte(_Scales(i))})
                 Case ColumnKind.DateTime
@@ -124,24 +126,23 @@ Public Class TokenWriter
             End Select
             BVarchar(reader.GetName(i))
         Next
-        Return kinds
-    End Function
+    End Sub
 
-    Public Sub Row(ByVal reader As MySqlDataReader, ByVal kinds As ColumnKind())
+    Public Sub Row(ByVal reader As MySqlDataReader)
         _Out.Write(CByte(&HD1))
-        For i As Integer = 0 To kinds.Length - 1
+        For i As Integer = 0 To _Kinds.Count - 1
             Dim value As Object = reader.GetValue(i)
             If IsDBNull(value) Then
-                If kinds(i) = ColumnKind.Text OrElse kinds(i) = ColumnKind.Binary Then
+                If _Kinds(i) = ColumnKind.Text OrElse _Kinds(i) = ColumnKind.Binary Then
                     _Out.Write(ULong.MaxValue)
                 Else
                     _Out.Write(CByte(0))
                 End If
                 Continue For
             End If
-            Select Case kinds(i)
+            Select Case _Kinds(i)
                 Case ColumnKind.Int1, ColumnKind.Int2, ColumnKind.Int4, ColumnKind.Int8
-                    Dim size As Integer = IntSize(kinds(i))
+                    Dim size As Integer = IntSize(_Kinds(i))
                     _Out.Write(CByte(size))
                     _Out.Write(BitConverter.GetBytes(Convert.ToInt64(value)), 0, size)
                 Case ColumnKind.Bit
