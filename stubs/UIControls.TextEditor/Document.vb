@@ -4,19 +4,16 @@ Namespace UIControls.TextEditor.Document
 
     Public Enum TextMarkerType
         SolidBlock
-        Underlined
     End Enum
 
     Public Class TextMarker
         Public ReadOnly Offset As Integer
         Public ReadOnly Length As Integer
-        Public ReadOnly TextMarkerType As TextMarkerType
         Public ReadOnly Color As Color
 
         Public Sub New(ByVal offset As Integer, ByVal length As Integer, ByVal textMarkerType As TextMarkerType, ByVal color As Color)
             Me.Offset = offset
             Me.Length = length
-            Me.TextMarkerType = textMarkerType
             Me.Color = color
         End Sub
     End Class

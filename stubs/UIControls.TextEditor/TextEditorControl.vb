@@ -73,7 +73,7 @@ Namespace UIControls.TextEditor
         ''' "SQL" or "VBNET"; any other name leaves the text uncoloured.
         ''' </summary>
         Public Sub SetHighlighting(ByVal name As String)
-            Dim words As String() = New String() {}
+            Dim words As String() = Nothing
             Keywords.TryGetValue(name, words)
             _Keywords = New HashSet(Of String)(If(words, New String() {}), StringComparer.OrdinalIgnoreCase)
             ShowColours()
