@@ -13,20 +13,17 @@ Public Module TestDatabase
     End Sub
 
     ''' <summary>
-    ''' A String search with one rule over the chosen kinds of object.
+    ''' A String search with one rule over the tables.
     ''' </summary>
     Public Function Criteria(ByVal text As String, Optional ByVal condition As SearchCriteria.CriteriaRow.SearchConditions = SearchCriteria.CriteriaRow.SearchConditions.Contain) As SearchCriteria
         Dim retval As New SearchCriteria
-        Dim row As New SearchCriteria.CriteriaRow
-        row.Condition = condition
-        row.SearchText = text
-        retval.AddCriteria(row)
         retval.SearchTables = True
-        Return retval
+        Return AddRule(retval, String.Empty, text, condition)
     End Function
 
-    Public Function AddRule(ByVal criteria As SearchCriteria, ByVal prefix As String, ByVal text As String) As SearchCriteria
+    Public Function AddRule(ByVal criteria As SearchCriteria, ByVal prefix As String, ByVal text As String, Optional ByVal condition As SearchCriteria.CriteriaRow.SearchConditions = SearchCriteria.CriteriaRow.SearchConditions.Contain) As SearchCriteria
         Dim row As New SearchCriteria.CriteriaRow
+        row.Condition = condition
         row.Prefix = prefix
         row.SearchText = text
         criteria.AddCriteria(row)
