@@ -24,6 +24,7 @@ Public Class frmCriteriaDefinition
             ' stored and restored by list position, so the items must stay in enum order.
             cmbCondition.Items.Add(EnumItem.Replace("_", Space(1)))
         Next
+        cmbCondition.SelectedIndex = BusinessLogic.SearchCriteria.CriteriaRow.SearchConditions.Contain
     End Sub
 
     Private Sub Load_Datagrid()
@@ -53,7 +54,7 @@ Public Class frmCriteriaDefinition
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim criteriaRow As New BusinessLogic.SearchCriteria.CriteriaRow
 
-        ' SelectedIndex is -1 when no condition is chosen, and that value is stored as is.
+        ' The condition box starts at Contain, so a condition is always chosen.
         criteriaRow.Condition = cmbCondition.SelectedIndex
         criteriaRow.Prefix = cmbPrefix.Text
         criteriaRow.SearchText = txtSearchText.Text
