@@ -59,9 +59,14 @@ Public Class SearchCriteria
     Public Property SearchViews As Boolean
     Public Property SearchData As Boolean
 
+    ''' <summary>
+    ''' A new list of the same rows on each get: rules change only through AddCriteria,
+    ''' RemoveCriteria and ClearAll. A grid bound to it again after a change then starts afresh,
+    ''' where Mono's cached CurrencyManager would keep a position past the end of the same list.
+    ''' </summary>
     Public ReadOnly Property CriteriaCollection() As List(Of CriteriaRow)
         Get
-            Return _CriteriaCollection
+            Return New List(Of CriteriaRow)(_CriteriaCollection)
         End Get
     End Property
 

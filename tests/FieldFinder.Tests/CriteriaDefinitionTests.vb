@@ -36,4 +36,29 @@ Public Class CriteriaDefinitionTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AddWithoutChoosingAConditionStoresContain()
+        Using frm As New frmCriteriaDefinition
+            frm.Show()
+            frm.txtSearchText.Text = "abc"
+            frm.btnAdd.PerformClick()
+            Assert.Equal("Contain 'abc'", frm.SearchCriteria.CriteriaQuery())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheLastRuleKeepsTheOthers()
+        Using frm As New frmCriteriaDefinition
+            frm.Show()
+            Enter(frm, 0, "", "cust")
+            frm.btnAdd.PerformClick()
+            Enter(frm, 1, "OR", "tmp")
+            frm.btnAdd.PerformClick()
+            frm.dgvCriteria.CurrentCell = frm.dgvCriteria.Rows(1).Cells(0)
+            frm.btnDelete.PerformClick()
+            Assert.Equal("Contain 'cust'", frm.SearchCriteria.CriteriaQuery())
+            Assert.Equal(1, frm.dgvCriteria.Rows.Count)
+        End Using
+    End Sub
+
 End Class
