@@ -18,6 +18,16 @@ Public Class CommonFunctions
         End If
 
     End Sub
+    ''' <summary>
+    ''' Removes a page from its tab control. Under Mono, removing the page that holds the focus
+    ''' throws in TabControl.OnEnter, so the focus moves to the tab control first.
+    ''' </summary>
+    Public Shared Sub RemovePage(ByVal page As TabPage)
+        Dim pages As TabControl = TryCast(page.Parent, TabControl)
+        If pages Is Nothing Then Exit Sub
+        pages.Focus()
+        pages.TabPages.Remove(page)
+    End Sub
     Public Shared Sub NewQuery()
 
         System.Diagnostics.Debugger.Break()

@@ -186,7 +186,7 @@ Public Class QueryContainer
         If ctp Is Nothing Then Exit Sub
         ' The query is closed by removing its hosting SqlTabPage from that page's parent
         ' TabControl.
-        DirectCast(ctp.Parent, TabControl).TabPages.Remove(ctp)
+        BusinessLogic.CommonFunctions.RemovePage(ctp)
     End Sub
     Private Sub tsmiSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSave.Click
         ' Save writes only while _FileSaved is False. It is set True by OpenFile and after each

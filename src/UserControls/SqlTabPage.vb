@@ -67,7 +67,7 @@ Public Class SqlTabPage
 
     Private Sub _QueryContainer_CloseRequest() Handles _QueryContainer.CloseRequest
         ' Escape closes the page, as the container's Close menu does.
-        If TypeOf Me.Parent Is TabControl Then DirectCast(Me.Parent, TabControl).TabPages.Remove(Me)
+        BusinessLogic.CommonFunctions.RemovePage(Me)
     End Sub
 
 End Class

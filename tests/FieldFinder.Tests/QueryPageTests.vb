@@ -66,6 +66,8 @@ Public Class QueryPageTests
         Dim page As Control = container.Parent
         Dim pages As TabControl = CType(page.Parent, TabControl)
         Using container.FindForm()
+            ' The focus inside the page that goes.
+            Control(Of DataGridView)(container, "grdResult").Focus()
             Raise(container, "grd_KeyDown", New KeyEventArgs(Keys.Escape))
             Assert.Equal(0, pages.TabCount)
             page.Dispose()
