@@ -5,12 +5,14 @@ Namespace UserControls
 ''' </summary>
 Public Class HintToolStripStatusLabel
     Inherits ToolStripStatusLabel
-    Private Timer_Move As New Timers.Timer
+    ' A Windows Forms timer ticks on the UI thread: under Mono, DrawText's DoEvents on a thread of
+    ' its own races the UI thread for the X display and freezes the program.
+    Private Timer_Move As New Windows.Forms.Timer
 
     Public Sub New()
-        Timer_Move = New Timers.Timer
+        Timer_Move = New Windows.Forms.Timer
         Timer_Move.Interval = 2000
-        AddHandler Timer_Move.Elapsed, AddressOf Timer_Tick
+        AddHandler Timer_Move.Tick, AddressOf Timer_Tick
         Timer_Move.Start()
     End Sub
 
@@ -69,11 +71,6 @@ Public Class HintToolStripStatusLabel
 
     Private Delegate Sub dlgSetText(ByVal txt As String) 'set the text of the status label '
     Private Sub SetText(ByVal txt As String)
-        ' The timer ticks on a thread of its own, so the text is set on the status strip's thread.
-        If Me.Parent IsNot Nothing AndAlso Me.Parent.InvokeRequired Then
-            Me.Parent.Invoke(New dlgSetText(AddressOf SetText), txt)
-            Return
-        End If
         Me.Text = txt
     End Sub
 
