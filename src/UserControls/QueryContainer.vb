@@ -318,6 +318,9 @@ Public Class QueryContainer
     Private Sub QueryContainer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.ContextMenuStrip = myContextMenuStrip
         tsSearch.Visible = False
+        ' Mono lays a tool strip's text box out at the box's preferred width, which is 0 whatever
+        ' AutoSize and Size say: a minimum width keeps the designed one.
+        tssSearchText.TextBox.MinimumSize = New Size(tssSearchText.Width, 0)
         PrepareTabControl()
         PrepareRichTextBox()
         PrepareResultGrid()

@@ -42,6 +42,9 @@ Public Class QueryPageTests
     Public Sub FindNextPreviousAndHighlightMarkTheText()
         Dim container As QueryContainer = OpenPage("select a from b where a = 1 and a > 0", False)
         Using container.FindForm()
+            container.FindForm().Width = 1000
+            container.tsbSearch.PerformClick()
+            Assert.Equal(212, container.tssSearchText.Bounds.Width)
             container.tssSearchText.Text = "a"
             container.tsbSearchNext.PerformClick()
             Assert.Equal("7+1", Marked(container))
