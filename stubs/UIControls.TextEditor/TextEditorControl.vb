@@ -1,6 +1,7 @@
 ' Stand-in for the text editor library that no registry serves here: only the members that
 ' FieldFinder calls, on a RichTextBox. Keywords of the chosen syntax are coloured, and markers show
-' as the text's back colour after Refresh.
+' after Refresh as bold, underlined text in a dark shade of their colour (Mono's RichTextBox does not
+' paint a back colour).
 Namespace UIControls.TextEditor
 
     Public Structure TextLocation
@@ -103,7 +104,7 @@ Namespace UIControls.TextEditor
         End Sub
 
         ''' <summary>
-        ''' Colours the keywords, then lays each marker's colour behind its text.
+        ''' Colours the keywords, then marks each marker's text.
         ''' </summary>
         Private Sub ShowColours()
             Dim start As Integer = _TextBox.SelectionStart
@@ -111,7 +112,7 @@ Namespace UIControls.TextEditor
             Dim text As String = _TextBox.Text
             _TextBox.SelectAll()
             _TextBox.SelectionColor = _TextBox.ForeColor
-            _TextBox.SelectionBackColor = _TextBox.BackColor
+            _TextBox.SelectionFont = _TextBox.Font
             For Each word As Match In Regex.Matches(text, "\w+")
                 If _Keywords.Contains(word.Value) Then
                     _TextBox.Select(word.Index, word.Length)
@@ -121,7 +122,8 @@ Namespace UIControls.TextEditor
             For Each marker As Document.TextMarker In _Document.MarkerStrategy.Markers
                 If marker.Offset >= 0 AndAlso marker.Offset + marker.Length <= text.Length Then
                     _TextBox.Select(marker.Offset, marker.Length)
-                    _TextBox.SelectionBackColor = marker.Color
+                    _TextBox.SelectionColor = ControlPaint.Dark(marker.Color, 0.5F)
+                    _TextBox.SelectionFont = New Font(_TextBox.Font, FontStyle.Bold Or FontStyle.Underline)
                 End If
             Next
             _TextBox.Select(start, length)
