@@ -24,9 +24,7 @@ Public Class SearchPanel
             ' stay in enum order, as Load_Lookups fills them.
             row.Condition = CType(Me.cmbSearchCondition.SelectedIndex, CriteriaRow.SearchConditions)
             row.Prefix = String.Empty
-            ' Single quotes are doubled so the text can sit inside a SQL string literal, e.g. it's
-            ' becomes it''s.
-            row.SearchText = cmbSearchText.Text.Replace("'", "''")
+            row.SearchText = cmbSearchText.Text
             _SearchCriteria.AddCriteria(row)
         End If
         _SearchCriteria.SearchData = Me.chkData.Checked

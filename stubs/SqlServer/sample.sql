@@ -1,5 +1,7 @@
 -- Sample database for the SQL Server stand-in (MariaDB), and the login sa that FieldFinder uses.
-CREATE DATABASE IF NOT EXISTS SampleShop;
+-- start.sh loads it afresh on every start.
+DROP DATABASE IF EXISTS SampleShop;
+CREATE DATABASE SampleShop;
 USE SampleShop;
 
 CREATE TABLE Customers (
@@ -39,7 +41,7 @@ INSERT INTO Products VALUES
 
 INSERT INTO Orders VALUES
   (100, 1, 1, 10, 2, 'Gift wrap please'),
-  (100, 2, 1, 12, 1, NULL),
+  (100, 2, 1, 12, 1, 'For Mr O''Brien'),
   (101, 1, 3, 11, 4, 'Leave at the door');
 
 CREATE VIEW vCustomerOrders AS

@@ -1,13 +1,13 @@
 #!/usr/bin/env bash
 # Starts the SQL Server stand-in: MariaDB (if it isn't running), the sample database SampleShop
-# (if it is missing), then the stand-in itself in the background on 127.0.0.1:${SQLSERVER_PORT:-1433}.
+# (made afresh), then the stand-in itself in the background on 127.0.0.1:${SQLSERVER_PORT:-1433}.
 set -eu
 here="$(cd "$(dirname "$0")" && pwd)"
 port="${SQLSERVER_PORT:-1433}"
 answers() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 
 mariadb-admin ping >/dev/null 2>&1 || service mariadb start >/dev/null
-mariadb -e "USE SampleShop" >/dev/null 2>&1 || mariadb < "$here/sample.sql"
+mariadb < "$here/sample.sql"
 
 if ! answers "$port"; then
   dotnet build "$here/SqlServer.vbproj" -c Release -v q -nologo >/dev/null

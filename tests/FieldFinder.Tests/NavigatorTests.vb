@@ -75,13 +75,14 @@ Public Class NavigatorTests
         Using main As New mdiMain
             Dim navigator As frmNavigator = NewNavigator(main)
             navigator.SearchPanel.chkData.Checked = True
-            SearchFor(navigator, "teapot")
-            SelectNode(navigator, 0, "Products")
+            ' A quote is searched as typed.
+            SearchFor(navigator, "O'Brien")
+            SelectNode(navigator, 0, "Orders")
             navigator.mnuMatchingRows.PerformClick()
 
             Dim grid As DataGridView = main.MdiChildren.SelectMany(Function(f) f.Controls.OfType(Of DataGridView)()).Single()
             Dim rows As DataTable = CType(grid.DataSource, DataTable)
-            Assert.Equal("Blue Teapot", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r("ProductName"))))
+            Assert.Equal("For Mr O'Brien", String.Join(",", rows.Rows.Cast(Of DataRow).Select(Function(r) r("Comment"))))
             DisposeChildren(main)
         End Using
     End Sub
