@@ -86,10 +86,10 @@ Public Class SearchTests
         Assert.Contains("dc = New DataColumn(""CreditLimit"") : dc.DataType = GetType(Decimal) : dt.Columns.Add(dc)", dataset)
         Assert.Contains("dr(""CustomerName"") = ""Chen Wei"" : dr(""City"") = ""Shanghai"" : dr(""CreditLimit"") = DBNULL.Value", dataset)
 
-        Assert.Contains("SELECT COUNT(*) INTO OrderCount FROM Orders", TemplateCollection.Procedures.Modify("SampleShop", "usp_CustomerOrderCount", ConnectionString))
+        Assert.Contains("CREATE PROCEDURE usp_CustomerOrderCount(IN CustomerId INT, OUT OrderCount INT)" & vbLf & "BEGIN" & vbLf & "  SELECT COUNT(*) INTO OrderCount FROM Orders", TemplateCollection.Procedures.Modify("SampleShop", "usp_CustomerOrderCount", ConnectionString))
         Assert.StartsWith("Public Shared Sub usp_CustomerOrderCount(ByVal CustomerId AS Integer,ByRef OrderCount AS Integer)", TemplateCollection.Procedures.GenerateClassWithParameters("SampleShop", "usp_CustomerOrderCount", ConnectionString))
         Assert.Contains("objSQLParms(1) = New SqlParameter(""OrderCount"",SqlDbType.Int)", TemplateCollection.Procedures.GenerateClassWithDataRow("SampleShop", "usp_CustomerOrderCount", ConnectionString))
-        Assert.Contains("RETURN (SELECT City FROM Customers WHERE CustomerId = Id)", TemplateCollection.Functions.Modify("SampleShop", "fn_CustomerCity", ConnectionString))
+        Assert.Contains("CREATE FUNCTION fn_CustomerCity(Id INT) RETURNS varchar(40)" & vbLf & "BEGIN" & vbLf & "  RETURN (SELECT City FROM Customers WHERE CustomerId = Id)", TemplateCollection.Functions.Modify("SampleShop", "fn_CustomerCity", ConnectionString))
     End Sub
 
     <Fact>
