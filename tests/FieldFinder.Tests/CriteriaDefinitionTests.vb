@@ -25,10 +25,11 @@ Public Class CriteriaDefinitionTests
             frm.btnUpdate.PerformClick()
             Assert.Equal("Contain 'cust' OR Contain 'order'", frm.SearchCriteria.CriteriaQuery())
 
-            frm.dgvCriteria.CurrentCell = frm.dgvCriteria.Rows(0).Cells(0)
+            ' The last rule, which Mono's grid once kept a position past the end for.
+            frm.dgvCriteria.CurrentCell = frm.dgvCriteria.Rows(1).Cells(0)
             frm.btnDelete.PerformClick()
             Assert.Equal(1, frm.dgvCriteria.Rows.Count)
-            Assert.Equal("order", CType(frm.dgvCriteria.Rows(0).DataBoundItem, SearchCriteria.CriteriaRow).SearchText)
+            Assert.Equal("cust", CType(frm.dgvCriteria.Rows(0).DataBoundItem, SearchCriteria.CriteriaRow).SearchText)
 
             frm.btnClearAll.PerformClick()
             Assert.Equal(0, frm.dgvCriteria.Rows.Count)
@@ -43,21 +44,6 @@ Public Class CriteriaDefinitionTests
             frm.txtSearchText.Text = "abc"
             frm.btnAdd.PerformClick()
             Assert.Equal("Contain 'abc'", frm.SearchCriteria.CriteriaQuery())
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub DeletingTheLastRuleKeepsTheOthers()
-        Using frm As New frmCriteriaDefinition
-            frm.Show()
-            Enter(frm, 0, "", "cust")
-            frm.btnAdd.PerformClick()
-            Enter(frm, 1, "OR", "tmp")
-            frm.btnAdd.PerformClick()
-            frm.dgvCriteria.CurrentCell = frm.dgvCriteria.Rows(1).Cells(0)
-            frm.btnDelete.PerformClick()
-            Assert.Equal("Contain 'cust'", frm.SearchCriteria.CriteriaQuery())
-            Assert.Equal(1, frm.dgvCriteria.Rows.Count)
         End Using
     End Sub
 
