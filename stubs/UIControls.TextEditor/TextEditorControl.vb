@@ -119,11 +119,12 @@ Namespace UIControls.TextEditor
                     _TextBox.SelectionColor = Color.Blue
                 End If
             Next
+            Dim marked As New Font(_TextBox.Font, FontStyle.Bold Or FontStyle.Underline)
             For Each marker As Document.TextMarker In _Document.MarkerStrategy.Markers
                 If marker.Offset >= 0 AndAlso marker.Offset + marker.Length <= text.Length Then
                     _TextBox.Select(marker.Offset, marker.Length)
                     _TextBox.SelectionColor = ControlPaint.Dark(marker.Color, 0.5F)
-                    _TextBox.SelectionFont = New Font(_TextBox.Font, FontStyle.Bold Or FontStyle.Underline)
+                    _TextBox.SelectionFont = marked
                 End If
             Next
             _TextBox.Select(start, length)
