@@ -25,12 +25,12 @@ Module SqlRewriter
     Private Function ScopeSchemaView(ByVal m As Match) As String
         Dim view As String = m.Groups(1).Value.ToUpperInvariant()
         Dim aliasName As String = If(m.Groups(2).Success, m.Groups(2).Value, view)
-        Dim schemaColumn As String = "TABLE_SCHEMA"
         ' SQL Server's ROUTINE_DEFINITION is the whole CREATE statement, MariaDB's the body alone: the
         ' statement is built from the parameter list that mysql.proc records, beside the columns read.
         If view = "ROUTINES" Then Return "(SELECT R.SPECIFIC_NAME, R.ROUTINE_SCHEMA, R.ROUTINE_NAME, R.ROUTINE_TYPE, " &
             "CONCAT('CREATE ', R.ROUTINE_TYPE, ' ', R.ROUTINE_NAME, '(', CONVERT(P.param_list USING utf8mb4), ')', IF(R.ROUTINE_TYPE = 'FUNCTION', CONCAT(' RETURNS ', R.DTD_IDENTIFIER), ''), CHAR(10 USING utf8mb4), R.ROUTINE_DEFINITION) AS ROUTINE_DEFINITION " &
             "FROM information_schema.ROUTINES R JOIN mysql.proc P ON P.db = R.ROUTINE_SCHEMA AND P.name = R.SPECIFIC_NAME AND P.type = R.ROUTINE_TYPE WHERE R.ROUTINE_SCHEMA = DATABASE()) " & aliasName
+        Dim schemaColumn As String = "TABLE_SCHEMA"
         If view = "PARAMETERS" Then schemaColumn = "SPECIFIC_SCHEMA"
         If view = "SCHEMATA" Then schemaColumn = "SCHEMA_NAME"
         Return "(SELECT * FROM information_schema." & view & " WHERE " & schemaColumn & " = DATABASE()) " & aliasName
