@@ -182,10 +182,10 @@ Public Class QueryContainer
 
     Private Sub tsmiClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiClose.Click
         'Get parent.
-        Dim ctp As SqlTabPage = TryCast(Me.Parent, SqlTabPage)
+        Dim ctp As TabPage = TryCast(Me.Parent, TabPage)
         If ctp Is Nothing Then Exit Sub
-        ' The query is closed by removing its hosting SqlTabPage from that page's parent
-        ' TabControl.
+        ' The query or code is closed by removing its hosting tab page (a SqlTabPage or a
+        ' RichTextTabPage) from that page's parent TabControl.
         BusinessLogic.CommonFunctions.RemovePage(ctp)
     End Sub
     Private Sub tsmiSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSave.Click

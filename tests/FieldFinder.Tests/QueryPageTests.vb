@@ -9,13 +9,18 @@ Public Class QueryPageTests
     ''' A shown form whose tab control holds the new page; the test disposes the form itself.
     ''' </summary>
     Private Shared Function OpenPage(ByVal query As String, ByVal run As Boolean) As QueryContainer
+        Dim pages As TabControl = ShownTabControl()
+        CommonFunctions.AddQueryPage(query, pages, ConnectionString, run)
+        Return CType(pages.SelectedTab.Controls(0), QueryContainer)
+    End Function
+
+    Private Shared Function ShownTabControl() As TabControl
         Dim frm As New Form
         Dim pages As New TabControl
         pages.Dock = DockStyle.Fill
         frm.Controls.Add(pages)
         frm.Show()
-        CommonFunctions.AddQueryPage(query, pages, ConnectionString, run)
-        Return CType(pages.SelectedTab.Controls(0), QueryContainer)
+        Return pages
     End Function
 
     Private Shared Function Marked(ByVal container As QueryContainer) As String
@@ -72,6 +77,22 @@ Public Class QueryPageTests
             ' The focus inside the page that goes.
             Control(Of DataGridView)(container, "grdResult").Focus()
             Raise(container, "grd_KeyDown", New KeyEventArgs(Keys.Escape))
+            Assert.Equal(0, pages.TabCount)
+            page.Dispose()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CloseRemovesACodePage()
+        ' Built as frmNavigator.AddCodePage builds it.
+        Dim pages As TabControl = ShownTabControl()
+        Dim page As New RichTextTabPage
+        page.Text = "Customers.vb"
+        page.ContentText = "Public Class Customers"
+        page.Syntax = RichTextTabPage.Syntaxes.VBNET
+        pages.TabPages.Add(page)
+        Using pages.FindForm()
+            CType(page.Controls(0), QueryContainer).tsmiClose.PerformClick()
             Assert.Equal(0, pages.TabCount)
             page.Dispose()
         End Using
