@@ -280,7 +280,7 @@ Public Class TemplateCollection
       Next
 
       builder.AppendLine("")
-      builder.AppendLine("SqlHelper.ExecuteNonQuery(Activate_UI_Properties.DbConnectionString, CommandType.StoredProcedure, """ & "[" & ProcedureName & "]" & """)")
+      builder.AppendLine("SqlHelper.ExecuteNonQuery(Activate_UI_Properties.DbConnectionString, CommandType.StoredProcedure, """ & "[" & ProcedureName & "]" & """, objSQLParms)")
       builder.AppendLine("")
       builder.AppendLine("        Catch ex As Exception")
       builder.AppendLine("")
@@ -339,7 +339,7 @@ Public Class TemplateCollection
       Next
 
       builder.AppendLine("")
-      builder.AppendLine("SqlHelper.ExecuteNonQuery(Activate_UI_Properties.DbConnectionString, CommandType.StoredProcedure, """ & "[" & ProcedureName & "]" & """)")
+      builder.AppendLine("SqlHelper.ExecuteNonQuery(trn, CommandType.StoredProcedure, """ & "[" & ProcedureName & "]" & """, objSQLParms)")
       builder.AppendLine("")
       builder.AppendLine("        Catch ex As Exception")
       builder.AppendLine("")

@@ -87,8 +87,12 @@ Public Class SearchTests
         Assert.Contains("dr(""CustomerName"") = ""Chen Wei"" : dr(""City"") = ""Shanghai"" : dr(""CreditLimit"") = DBNULL.Value", dataset)
 
         Assert.Contains("CREATE PROCEDURE usp_CustomerOrderCount(IN CustomerId INT, OUT OrderCount INT)" & vbLf & "BEGIN" & vbLf & "  SELECT COUNT(*) INTO OrderCount FROM Orders", TemplateCollection.Procedures.Modify("SampleShop", "usp_CustomerOrderCount", ConnectionString))
-        Assert.StartsWith("Public Shared Sub usp_CustomerOrderCount(ByVal CustomerId AS Integer,ByRef OrderCount AS Integer)", TemplateCollection.Procedures.GenerateClassWithParameters("SampleShop", "usp_CustomerOrderCount", ConnectionString))
-        Assert.Contains("objSQLParms(1) = New SqlParameter(""OrderCount"",SqlDbType.Int)", TemplateCollection.Procedures.GenerateClassWithDataRow("SampleShop", "usp_CustomerOrderCount", ConnectionString))
+        Dim withParameters As String = TemplateCollection.Procedures.GenerateClassWithParameters("SampleShop", "usp_CustomerOrderCount", ConnectionString)
+        Assert.StartsWith("Public Shared Sub usp_CustomerOrderCount(ByVal CustomerId AS Integer,ByRef OrderCount AS Integer)", withParameters)
+        Assert.Contains("SqlHelper.ExecuteNonQuery(Activate_UI_Properties.DbConnectionString, CommandType.StoredProcedure, ""[usp_CustomerOrderCount]"", objSQLParms)", withParameters)
+        Dim withRow As String = TemplateCollection.Procedures.GenerateClassWithDataRow("SampleShop", "usp_CustomerOrderCount", ConnectionString)
+        Assert.Contains("objSQLParms(1) = New SqlParameter(""OrderCount"",SqlDbType.Int)", withRow)
+        Assert.Contains("SqlHelper.ExecuteNonQuery(trn, CommandType.StoredProcedure, ""[usp_CustomerOrderCount]"", objSQLParms)", withRow)
         Assert.Contains("CREATE FUNCTION fn_CustomerCity(Id INT) RETURNS varchar(40)" & vbLf & "BEGIN" & vbLf & "  RETURN (SELECT City FROM Customers WHERE CustomerId = Id)", TemplateCollection.Functions.Modify("SampleShop", "fn_CustomerCity", ConnectionString))
     End Sub
 
