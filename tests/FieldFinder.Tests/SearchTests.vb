@@ -70,9 +70,11 @@ Public Class SearchTests
         Dim products As TableNode = CType(tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Name = "Products"), TableNode)
         Assert.True(CBool(products.IsData))
         Assert.Equal("TableData", products.ImageKey)
+        ' Blue Teapot's name and Tea Towel's notes: two columns of one table.
         Assert.Equal("ColumnData", products.Nodes("ProductName").ImageKey)
+        Assert.Equal("ColumnData", products.Nodes("Notes").ImageKey)
         Assert.Equal("ColumnName", products.Nodes("Price").ImageKey)
-        Assert.Equal("Blue Teapot", products.SearchData().Rows(0)("ProductName"))
+        Assert.Equal("Blue Teapot,Tea Towel", String.Join(",", products.SearchData().Rows.Cast(Of DataRow).Select(Function(r) r("ProductName"))))
     End Sub
 
     <Fact>

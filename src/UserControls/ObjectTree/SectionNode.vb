@@ -258,26 +258,27 @@ Namespace UserControls.ObjectTree
                 Dim tblNode As TableNode = Nothing
 
                 For Each row In dt.Rows
-                    ' Only the first row of each Table_Name group is processed.
+                    ' The first row of each Table_Name group finds or builds the table's node, and
+                    ' flags every column that the group's rows name.
                     If Not row("Table_Name") = TabelName Then
                         TabelName = row("Table_Name")
 
                         ' If the table is already listed from the table search, reuse its node and
-                        ' flag it and its matching column as data.
+                        ' flag it and its matching columns as data.
                         tblNode = GetTableNode(row("Table_Name"))
                         If tblNode Is Nothing = False Then
                             tblNode.IsData = True
                             tblNode.Populate()
                             ' Every child of a TableNode built in this class is a ColumnNode.
                             For Each colNode In tblNode.Nodes
-                                If colNode.DataRow("Column_Name") = row("Column_Name") Then
+                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = TabelName AndAlso r("Column_Name") = colNode.DataRow("Column_Name")) Then
                                     colNode.IsData = True
                                     colNode.Populate()
                                 End If
                             Next
                         Else
                             ' If the table is not listed yet, load its full column list so that
-                            ' the matching column appears in context with the others.
+                            ' the matching columns appear in context with the others.
                             tblNode = New TableNode
                             With tblNode
                                 tblNode.IsData = True
@@ -292,7 +293,7 @@ Namespace UserControls.ObjectTree
                                 colNode.Name = columnRow("column_name")
                                 colNode.SearchCriteria = SearchCriteria
                                 colNode.DataRow = columnRow
-                                If columnRow("column_name") = row("Column_Name") Then
+                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = TabelName AndAlso r("Column_Name") = columnRow("column_name")) Then
                                     colNode.IsData = True
                                 End If
                                 colNode.Populate()
