@@ -105,7 +105,8 @@ Public Class QueryContainer
                     Dim fm As New Forms.frmConnectionStringMaintenance
                     If fm.ShowDialog = Windows.Forms.DialogResult.OK Then
                         _ConnectionString = fm.ConnectionStringDefinition.ConnectionString
-                        Me.Text = Me.Text & " - {" & fm.ConnectionStringDefinition.InitialCatalog.Trim & "}"
+                        ' The hosting page's caption names the database; the query text stays as typed.
+                        Me.Parent.Text = Me.Parent.Text & " - {" & fm.ConnectionStringDefinition.InitialCatalog.Trim & "}"
                     Else
                         Return
                     End If
@@ -123,9 +124,9 @@ Public Class QueryContainer
 
             grdResult.DataSource = Nothing
             If Not result Is Nothing Then
-                ' With exactly one result set, the grid binds to that table. With zero or several,
-                ' it gets the whole DataSet.
-                If result.Tables.Count = 1 Then
+                ' With one result set or several, the grid binds to the first table; the record
+                ' count below lists every one. With none, it gets the whole DataSet.
+                If result.Tables.Count >= 1 Then
                     grdResult.DataSource = result.Tables(0)
                 Else
                     grdResult.DataSource = result

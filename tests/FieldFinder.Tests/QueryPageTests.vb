@@ -40,6 +40,12 @@ Public Class QueryPageTests
             Assert.Equal("Error", container.tcResult.SelectedTab.Text)
             Assert.Contains("NoSuchTable", container.tcResult.SelectedTab.Controls(0).Text)
             Assert.Equal("Table Count = 0", container.lsslRecordCount.Text)
+
+            ' Two result sets: the grid shows the first.
+            container.Text = "SELECT * FROM Products; SELECT * FROM Customers"
+            container.tsmiRunQuery.PerformClick()
+            Assert.Equal("Table Count = 2 ; Table(00) Rows = 3 ; Table(01) Rows = 3", container.lsslRecordCount.Text)
+            Assert.Equal("Blue Teapot", Control(Of DataGridView)(container, "grdResult").Rows(0).Cells("ProductName").Value)
         End Using
     End Sub
 
