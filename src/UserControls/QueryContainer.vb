@@ -86,8 +86,8 @@ Public Class QueryContainer
             ' The bytes are decoded as UTF-8, the same default encoding StreamWriter uses in
             ' SaveText.
             txtQuery.Text = System.Text.Encoding.UTF8.GetString(data, 0, count)
+            _FileSaved = True
         End If
-        _FileSaved = True
     End Sub
     Public Sub ExecuteQuery()
         Me.Cursor = Cursors.WaitCursor
@@ -191,10 +191,14 @@ Public Class QueryContainer
     End Sub
     Private Sub tsmiSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSave.Click
         ' Save writes only while _FileSaved is False. It is set True by OpenFile and after each
-        ' save, and only Save As clears it.
+        ' save, and an edit or Save As clears it.
         If Not _FileSaved Then
             SaveText()
         End If
+    End Sub
+    Private Sub txtQuery_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQuery.TextChanged
+        ' An edit makes the next Save write the text again.
+        _FileSaved = False
     End Sub
     Private Sub tsmiSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmiSaveAs.Click
         ' Clearing the file name makes SaveText show the dialog.

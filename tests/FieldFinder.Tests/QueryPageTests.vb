@@ -75,6 +75,22 @@ Public Class QueryPageTests
     End Sub
 
     <Fact>
+    Public Sub SaveWritesTheTextAgainAfterAnEdit()
+        Dim container As QueryContainer = OpenPage("SELECT 1", False)
+        Dim path As String = IO.Path.GetTempFileName()
+        Using container.FindForm()
+            ' The file that Save As would have chosen.
+            container.GetType().GetField("_FileName", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(container, path)
+            container.tsmiSave.PerformClick()
+            Assert.Equal("SELECT 1", IO.File.ReadAllText(path))
+            container.Text = "SELECT 2"
+            container.tsmiSave.PerformClick()
+            Assert.Equal("SELECT 2", IO.File.ReadAllText(path))
+        End Using
+        IO.File.Delete(path)
+    End Sub
+
+    <Fact>
     Public Sub EscapeClosesThePage()
         Dim container As QueryContainer = OpenPage("SELECT 1", True)
         Dim page As Control = container.Parent
