@@ -244,14 +244,14 @@ Public Class QueryContainer
         Index = GetIndex(SearchString, Index, False)
 
 
-        Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
-        txtQuery.Document.MarkerStrategy.AddMarker(m)
-
-        'Save mark to list
-        markList.Add(m)
-
-        ' Index is -1 when nothing matches, and the caret then stays where it was.
+        ' Index is -1 when nothing matches: nothing is marked, and the caret stays where it was.
         If Index >= 0 Then
+            Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+            txtQuery.Document.MarkerStrategy.AddMarker(m)
+
+            'Save mark to list
+            markList.Add(m)
+
             ' Previous leaves the caret at the match start, so the next Substring(0, Index)
             ' excludes this match.
             Me.txtQuery.ActiveTextAreaControl.Caret.Position = txtQuery.Document.OffsetToPosition(Index)
@@ -269,12 +269,12 @@ Public Class QueryContainer
         Index = GetIndex(SearchString, Index, True)
 
 
-        Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
-        txtQuery.Document.MarkerStrategy.AddMarker(m)
-
-        'Save mark to list
-        markList.Add(m)
         If Index >= 0 Then
+            Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+            txtQuery.Document.MarkerStrategy.AddMarker(m)
+
+            'Save mark to list
+            markList.Add(m)
             ' Next leaves the caret after the match, so the following search starts past it.
             Me.txtQuery.ActiveTextAreaControl.Caret.Position = txtQuery.Document.OffsetToPosition(Index + SearchString.Length)
         End If
@@ -283,6 +283,7 @@ Public Class QueryContainer
 
     End Sub
     Private Sub tsbHighlightAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHighlightAll.Click
+        ClearSearchResult()
 
         Dim CaretPos As TextLocation = Me.txtQuery.ActiveTextAreaControl.Caret.Position
         Dim Index As Integer = 0
@@ -293,11 +294,14 @@ Public Class QueryContainer
 
         Do
 
-            Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
-            txtQuery.Document.MarkerStrategy.AddMarker(m)
+            ' Nothing is marked when the text does not occur (Index -1).
+            If Index >= 0 Then
+                Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+                txtQuery.Document.MarkerStrategy.AddMarker(m)
 
-            'Save mark to list
-            markList.Add(m)
+                'Save mark to list
+                markList.Add(m)
+            End If
 
             ' Index + 1 keeps the same match from being found again. GetIndex wraps to the start,
             ' so the loop ends once it comes back to the first match. For "ab" in "ab ab", markers
@@ -453,11 +457,13 @@ Public Class QueryContainer
             Dim Starting As Integer = Index
             Do
 
-                Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
-                txtQuery.Document.MarkerStrategy.AddMarker(m)
+                If Index >= 0 Then
+                    Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+                    txtQuery.Document.MarkerStrategy.AddMarker(m)
 
-                'Save mark to list
-                markList.Add(m)
+                    'Save mark to list
+                    markList.Add(m)
+                End If
 
                 ' Same wrap-around loop as Highlight All: it stops when the search returns to the
                 ' first match, returns -1, or reaches the end of the text.

@@ -66,7 +66,14 @@ Public Class QueryPageTests
             container.tsbSearchPrevious.PerformClick()
             Assert.Equal("7+1", Marked(container))
             container.tsbHighlightAll.PerformClick()
-            Assert.Equal("7+1,7+1,22+1,28+1,32+1", Marked(container))
+            Assert.Equal("7+1,22+1,28+1,32+1", Marked(container))
+
+            ' Text that does not occur marks nothing.
+            container.tssSearchText.Text = "zzz"
+            container.tsbSearchNext.PerformClick()
+            Assert.Equal("", Marked(container))
+            container.tsbHighlightAll.PerformClick()
+            Assert.Equal("", Marked(container))
 
             container.HighlightText("where;1")
             Assert.Equal("16+5,26+1", Marked(container))
