@@ -160,11 +160,12 @@ Public Class TemplateCollection
 
           For Each dc As DataColumn In dtRows.Columns
             ' DBNull cells become DBNULL.Value. Every other value is written as a quoted string
-            ' from ToString, whatever the column's type.
+            ' from ToString, whatever the column's type, with its quotes doubled and its line
+            ' breaks written as vbCr and vbLf, so the literal stays valid on its one line.
             If IsDBNull(dr(dc.ColumnName)) Then
               builder.Append("dr(""" & dc.ColumnName & """) = DBNULL.Value : ")
             Else
-              builder.Append("dr(""" & dc.ColumnName & """) = """ & dr(dc.ColumnName).ToString & """ : ")
+              builder.Append("dr(""" & dc.ColumnName & """) = """ & dr(dc.ColumnName).ToString.Replace("""", """""").Replace(vbCr, """ & vbCr & """).Replace(vbLf, """ & vbLf & """) & """ : ")
             End If
           Next
 

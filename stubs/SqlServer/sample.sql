@@ -36,7 +36,7 @@ INSERT INTO Customers VALUES
 
 INSERT INTO Products VALUES
   (10, 'Blue Teapot', 19.99, 'Glazed stoneware'),
-  (11, 'Green Mug', 7.50, NULL),
+  (11, 'Green Mug', 7.50, 'Holds 350 ml,\n"dishwasher safe"'),
   (12, 'Tea Towel', 4.25, 'Cotton, printed with a teapot');
 
 INSERT INTO Orders VALUES

@@ -87,6 +87,8 @@ Public Class SearchTests
         Dim dataset As String = TemplateCollection.Tables.GenerateDatasetForTableData("SampleShop", "Customers", ConnectionString)
         Assert.Contains("dc = New DataColumn(""CreditLimit"") : dc.DataType = GetType(Decimal) : dt.Columns.Add(dc)", dataset)
         Assert.Contains("dr(""CustomerName"") = ""Chen Wei"" : dr(""City"") = ""Shanghai"" : dr(""CreditLimit"") = DBNULL.Value", dataset)
+        ' A quote and a line break in a value.
+        Assert.Contains("dr(""Notes"") = ""Holds 350 ml,"" & vbLf & """"""dishwasher safe"""""" : ", TemplateCollection.Tables.GenerateDatasetForTableData("SampleShop", "Products", ConnectionString))
 
         Assert.Contains("CREATE PROCEDURE usp_CustomerOrderCount(IN CustomerId INT, OUT OrderCount INT)" & vbLf & "BEGIN" & vbLf & "  SELECT COUNT(*) INTO OrderCount FROM Orders", TemplateCollection.Procedures.Modify("SampleShop", "usp_CustomerOrderCount", ConnectionString))
         Dim withParameters As String = TemplateCollection.Procedures.GenerateClassWithParameters("SampleShop", "usp_CustomerOrderCount", ConnectionString)
