@@ -565,9 +565,9 @@ Public Class TemplateCollection
         builder.AppendLine("IF EXISTS (SELECT name ")
         builder.AppendLine("FROM SYSOBJECTS ")
         builder.AppendLine("WHERE Name = N'" & FunctionName & "' ")
-        ' Sysobjects type FN covers scalar functions only. Inline and multi-statement table
-        ' functions carry other type codes and are not matched by this check.
-        builder.AppendLine("AND 	  TYPE = 'FN')")
+        ' Sysobjects types FN, IF and TF cover scalar, inline table and multi-statement table
+        ' functions.
+        builder.AppendLine("AND 	  TYPE IN ('FN', 'IF', 'TF'))")
         builder.AppendLine("DROP FUNCTION " + FunctionName)
         builder.AppendLine("GO")
         ' The stored definition follows the GO so that CREATE FUNCTION starts its own batch.
