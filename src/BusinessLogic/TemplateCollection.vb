@@ -451,10 +451,12 @@ Public Class TemplateCollection
 
         fields = New Text.StringBuilder
 
-        ' INSERT lists every column, key columns included, in schema order. The VALUES list below
-        ' must follow the same order.
+        ' INSERT lists every column but an identity column, whose value the server gives, key
+        ' columns included, in schema order. The VALUES list below must follow the same order.
         For Each dr As DataRow In New DBInformation(connectionstring).GetColumnsByTableName(TableName).Rows
-          fields.AppendLine(IIf(fields.ToString.Length > 0, " , ", "") + "[" + dr("COLUMN_NAME") + "]")
+          If dr("IS_IDENTITY") = 0 Then
+            fields.AppendLine(IIf(fields.ToString.Length > 0, " , ", "") + "[" + dr("COLUMN_NAME") + "]")
+          End If
         Next
 
         builder.AppendLine(fields.ToString)
@@ -466,7 +468,9 @@ Public Class TemplateCollection
         fields = New Text.StringBuilder
 
         For Each dr As DataRow In New DBInformation(connectionstring).GetColumnsByTableName(TableName).Rows
-          fields.AppendLine(IIf(fields.ToString.Length > 0, " , @", "@") + dr("COLUMN_NAME"))
+          If dr("IS_IDENTITY") = 0 Then
+            fields.AppendLine(IIf(fields.ToString.Length > 0, " , @", "@") + dr("COLUMN_NAME"))
+          End If
         Next
 
         builder.AppendLine(fields.ToString)

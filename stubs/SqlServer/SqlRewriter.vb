@@ -5,6 +5,7 @@ Module SqlRewriter
     Private ReadOnly TopPattern As New Regex("^\s*SELECT\s+TOP\s+(\d+)\s+", RegexOptions.IgnoreCase)
     Private ReadOnly SchemaPattern As New Regex("INFORMATION_SCHEMA\.\[?(\w+)\]?(?:\s+(?:AS\s+)?(?!(?:WHERE|ON|JOIN|INNER|LEFT|RIGHT|CROSS|FULL|ORDER|GROUP|HAVING|UNION)\b)(\w+))?", RegexOptions.IgnoreCase)
     Private ReadOnly SysDatabasesPattern As New Regex("master\.\.sysdatabases", RegexOptions.IgnoreCase)
+    Private ReadOnly IdentityPattern As New Regex("COLUMNPROPERTY\(OBJECT_ID\(.+?\),\s*(\w+)\.COLUMN_NAME,\s*'IsIdentity'\)", RegexOptions.IgnoreCase)
 
     Public Function Rewrite(ByVal sql As String) As String
         ' MariaDB's INFORMATION_SCHEMA spans every database: each view becomes the current
@@ -13,6 +14,10 @@ Module SqlRewriter
 
         ' GetSchema("Databases") reads master..sysdatabases: the login's databases stand in for it.
         sql = SysDatabasesPattern.Replace(sql, "(SELECT SCHEMA_NAME AS name, ROW_NUMBER() OVER (ORDER BY SCHEMA_NAME) AS dbid, CAST(NULL AS DATETIME) AS crdate FROM information_schema.SCHEMATA WHERE SCHEMA_NAME NOT IN ('mysql', 'information_schema', 'performance_schema', 'sys')) sysdatabases")
+
+        ' COLUMNPROPERTY(OBJECT_ID(...), C.COLUMN_NAME, 'IsIdentity') reads the COLUMNS row's own mark
+        ' of an identity column, which MariaDB calls auto_increment.
+        sql = IdentityPattern.Replace(sql, "IF($1.EXTRA LIKE '%auto_increment%', 1, 0)")
 
         ' SELECT TOP n ... becomes SELECT ... LIMIT n.
         Dim top As Match = TopPattern.Match(sql)

@@ -83,6 +83,9 @@ Public Class SearchTests
         Assert.Contains(" @CustomerId int" & Environment.NewLine & ", @CustomerName varchar(50)", save)
         Assert.Contains(", @CreditLimit decimal(10,2)", save)
         Assert.Contains("IF EXISTS(SELECT 1 FROM Customers WHERE " & Environment.NewLine & "CustomerId=@CustomerId", save)
+        ' CustomerId is an identity column: the server gives its value on insert.
+        Assert.Contains(" INSERT INTO [Customers]" & Environment.NewLine & " ( " & Environment.NewLine & "[CustomerName]" & Environment.NewLine, save)
+        Assert.Contains("VALUES" & Environment.NewLine & " ( " & Environment.NewLine & "@CustomerName" & Environment.NewLine, save)
 
         Dim dataset As String = TemplateCollection.Tables.GenerateDatasetForTableData("SampleShop", "Customers", ConnectionString)
         Assert.Contains("dc = New DataColumn(""CreditLimit"") : dc.DataType = GetType(Decimal) : dt.Columns.Add(dc)", dataset)
