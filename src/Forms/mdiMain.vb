@@ -215,7 +215,9 @@ Namespace Forms
         Private Sub mdiMain_MdiChildActivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.MdiChildActivate
             If Me.ActiveMdiChild Is Nothing Then Exit Sub
             ' This runs each time a child becomes active, and routes that child's caption changes
-            ' to Form_TextChanged.
+            ' to Form_TextChanged. The handler is removed first, so a child holds it once however
+            ' often it is activated.
+            RemoveHandler Me.ActiveMdiChild.TextChanged, AddressOf Form_TextChanged
             AddHandler Me.ActiveMdiChild.TextChanged, AddressOf Form_TextChanged
 
         End Sub
@@ -223,9 +225,10 @@ Namespace Forms
         ''' <summary>
         ''' The form re-runs activation for the sender after its caption changed. Clearing the active
         ''' child first with ActivateMdiChild(Nothing) fails under Mono, whose Windows list takes the
-        ''' new caption when it opens.
+        ''' new caption when it opens. The sender is an Object, as the event gives it, so that
+        ''' RemoveHandler finds the handler that AddHandler added (a relaxed delegate is a new one).
         ''' </summary>
-        Private Sub Form_TextChanged(ByVal sender As Form, ByVal e As EventArgs)
+        Private Sub Form_TextChanged(ByVal sender As Object, ByVal e As EventArgs)
             ActivateMdiChild(sender)
         End Sub
 

@@ -18,6 +18,17 @@ Public Class MainWindowTests
 
             main.mnuFileNewEditor.PerformClick()
             main.mnuFileNewEditor.PerformClick()
+            ' After switching between the windows, a caption change activates its window once.
+            Dim first As Form = main.MdiChildren(0)
+            Dim second As Form = main.MdiChildren(1)
+            first.Activate()
+            second.Activate()
+            first.Activate()
+            Dim activations As Integer = 0
+            AddHandler main.MdiChildActivate, Sub() activations += 1
+            first.Text = "Renamed"
+            Assert.Equal(1, activations)
+
             main.mnuWindowsCascade.PerformClick()
             main.mnuWindowsVertical.PerformClick()
             main.mnuWindowsHorizontal.PerformClick()
