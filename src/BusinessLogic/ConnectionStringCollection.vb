@@ -14,6 +14,8 @@ Public Class ConnectionStringCollection
     ''' </summary>
     Private Shared Sub LoadData()
 
+        ' The key of the previous load is closed before it is replaced.
+        If _RegKey IsNot Nothing Then _RegKey.Close()
         _RegKey = RegistryHandler.CreateSubKey(RegistryHandler.KeyNames.ConnectionStrings, "")
         _DataSource = GetDatasource()
     End Sub

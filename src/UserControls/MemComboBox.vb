@@ -74,8 +74,9 @@ Public Class MemComboBox
         _RegKey.SetValue("Item" & _RegKey.GetValueNames.Length.ToString, Value)
     End Sub
     Private Sub ClearDatasource()
+        ' The entries go; Color values, which are no entries, stay.
         For Each Value As String In _RegKey.GetValueNames
-            _RegKey.DeleteValue(Value)
+            If Not Value.Contains("Color") Then _RegKey.DeleteValue(Value)
         Next
         _DataSource = New List(Of String)
         RefrshDataSource()
