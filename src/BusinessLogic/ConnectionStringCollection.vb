@@ -173,6 +173,8 @@ Public Class ConnectionStringCollection
                 Dim b As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(_Color))
                 Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(retval)
                 g.FillRectangle(b, 0, 0, 30, 30)
+                g.Dispose()
+                b.Dispose()
 
                 Return retval
 

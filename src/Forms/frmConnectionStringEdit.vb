@@ -134,15 +134,16 @@ Public Class frmConnectionStringEdit
                 If Not bFillingCombo Then
                     bFillingCombo = True
                     ' Connects without an initial catalog, so the database list can be read even
-                    ' when the typed database does not exist.
-                    Dim csb As SqlConnection = New SqlConnection(Me.ConnectionString(False))
-                    csb.Open()
-                    cmbInitialCatalog.Items.Clear()
-                    cmbInitialCatalog.Sorted = True
-                    For Each dr As DataRow In csb.GetSchema("Databases").Rows
-                        cmbInitialCatalog.Items.Add(dr("database_name"))
-                    Next
-                    csb.Close()
+                    ' when the typed database does not exist. Using closes the connection when the
+                    ' list cannot be read, too.
+                    Using csb As SqlConnection = New SqlConnection(Me.ConnectionString(False))
+                        csb.Open()
+                        cmbInitialCatalog.Items.Clear()
+                        cmbInitialCatalog.Sorted = True
+                        For Each dr As DataRow In csb.GetSchema("Databases").Rows
+                            cmbInitialCatalog.Items.Add(dr("database_name"))
+                        Next
+                    End Using
                     bFillingCombo = False
                 End If
             Catch ex As Exception

@@ -91,6 +91,7 @@ Public Class frmConnectionStringMaintenance
             ConnectionStringCollection.DataAdd(definition)
             RefreshForm()
         End If
+        frmConnectionStringEdit.Dispose()
     End Sub
 
 

@@ -76,6 +76,7 @@ Namespace Forms
                     SettingManager.CurrentOptions = oNewOptions
                 End If
             End With
+            oForm.Dispose()
 
         End Sub
 
@@ -187,6 +188,7 @@ Namespace Forms
             ' Resizing moves the centre point, so the picture is redrawn straight away instead of
             ' waiting for Paint.
             DrawPicture(gr)
+            gr.Dispose()
         End Sub
 
         ''' <summary>

@@ -74,6 +74,7 @@ Public Class SearchPanel
                 frm.ShowDialog()
                 Me._SearchCriteria = frm.SearchCriteria
                 Me.cmbSearchText.Text = frm.SearchCriteria.CriteriaQuery()
+                frm.Dispose()
         End Select
         Me.Refresh()
     End Sub
