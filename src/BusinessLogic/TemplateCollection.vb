@@ -51,14 +51,14 @@ Public Class TemplateCollection
 		Public Shared ReadOnly Property [Select](ByVal TableName As String, ByVal ColumnName() As String) As String
 			Get
 				Dim builder As New Text.StringBuilder
-        Dim b2 As New StringBuilder
+        Dim columnList As New StringBuilder
         For Each columnItem As String In ColumnName
-          If b2.Length > 0 Then b2.Append(",")
-          b2.Append(columnItem)
+          If columnList.Length > 0 Then columnList.Append(",")
+          columnList.Append(columnItem)
         Next
 
         ' SELECT TOP 100 _SystemCom_Long,_SystemCom_Short FROM Array
-        builder.AppendLine("SELECT TOP 100 " + b2.ToString + " FROM " + TableName)
+        builder.AppendLine("SELECT TOP 100 " + columnList.ToString + " FROM " + TableName)
         Return builder.ToString
       End Get
 		End Property
@@ -360,7 +360,7 @@ Public Class TemplateCollection
     ''' USP_Orders_Save. The column schema is queried once per section. All five passes must return
     ''' the same column order so that the parameters, INSERT columns and VALUES line up.
     ''' </summary>
-    Public Shared ReadOnly Property Save(ByVal intialCatalog As String, ByVal TableName As String, ByVal connectionstring As String) As String
+    Public Shared ReadOnly Property Save(ByVal InitialCatalog As String, ByVal TableName As String, ByVal connectionstring As String) As String
       Get
         Dim ProcedureName As String = "USP_" + TableName + "_Save"
         Dim builder As New Text.StringBuilder

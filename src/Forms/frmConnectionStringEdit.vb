@@ -27,12 +27,12 @@ Public Class frmConnectionStringEdit
         End Set
     End Property
 
-    Public Property ConnectionString(Optional ByVal withIntialCatalog As Boolean = True) As String
+    Public Property ConnectionString(Optional ByVal withInitialCatalog As Boolean = True) As String
         Get
             Dim csb As New SqlConnectionStringBuilder
             csb.DataSource = cmbDatasource.Text
 
-            If withIntialCatalog Then
+            If withInitialCatalog Then
                 csb.InitialCatalog = cmbInitialCatalog.Text
             Else
                 csb.InitialCatalog = String.Empty

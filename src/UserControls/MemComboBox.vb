@@ -23,7 +23,7 @@ Public Class MemComboBox
     Public Sub LoadData()
         If Me.DesignMode Then Exit Sub
         _RegKey = RegistryHandler.CreateSubKey(RegistryHandler.KeyNames.RecentList, Me.Name)
-        RefrshDataSource()
+        RefreshDataSource()
     End Sub
 
     Public Sub SaveData(Optional ByVal AllowRepeat As Boolean = False)
@@ -43,13 +43,13 @@ Public Class MemComboBox
 
     Public Sub AddItems(ByVal value As String)
         AddToDataSource(value)
-        RefrshDataSource()
+        RefreshDataSource()
     End Sub
     Public Sub AddItems(ByVal values As List(Of String))
         For Each value As String In values
             AddToDataSource(value)
         Next
-        RefrshDataSource()
+        RefreshDataSource()
     End Sub
 
 #End Region
@@ -79,9 +79,9 @@ Public Class MemComboBox
             If Not Value.Contains("Color") Then _RegKey.DeleteValue(Value)
         Next
         _DataSource = New List(Of String)
-        RefrshDataSource()
+        RefreshDataSource()
     End Sub
-    Private Sub RefrshDataSource()
+    Private Sub RefreshDataSource()
         _DataSource = GetDatasource()
         ' Under Mono a suggestion list takes the keyboard, Enter included, from the box, so none is
         ' shown; the remembered entries stay in the drop-down list.

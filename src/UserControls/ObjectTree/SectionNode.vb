@@ -69,12 +69,12 @@ Namespace UserControls.ObjectTree
             Dim dt = DatabaseInformation.SearchTables(SearchCriteria)
             If Not dt Is Nothing Then
                 Dim row As DataRow = Nothing
-                Dim TabelName As String = String.Empty
+                Dim tableName As String = String.Empty
                 Dim tblNode As TableNode = Nothing
 
                 For Each row In dt.Rows
-                    If Not row("Table_Name") = TabelName Then
-                        TabelName = row("Table_Name")
+                    If Not row("Table_Name") = tableName Then
+                        tableName = row("Table_Name")
 
                         tblNode = New TableNode
                         With tblNode
@@ -113,12 +113,12 @@ Namespace UserControls.ObjectTree
             Dim dt = DatabaseInformation.SearchProcedures(SearchCriteria)
             If Not dt Is Nothing Then
                 Dim row As DataRow = Nothing
-                Dim spprocName As String = String.Empty
+                Dim procName As String = String.Empty
                 Dim spNode As ProcedureNode = Nothing
 
                 For Each row In dt.Rows
-                    If Not row("Name") = spprocName Then
-                        spprocName = row("Name")
+                    If Not row("Name") = procName Then
+                        procName = row("Name")
 
                         spNode = New ProcedureNode()
                         With spNode
@@ -253,15 +253,15 @@ Namespace UserControls.ObjectTree
 
             If Not dt Is Nothing Then
                 Dim row As DataRow = Nothing
-                Dim TabelName As String = String.Empty
+                Dim tableName As String = String.Empty
                 Dim colNode As ColumnNode = Nothing
                 Dim tblNode As TableNode = Nothing
 
                 For Each row In dt.Rows
                     ' The first row of each Table_Name group finds or builds the table's node, and
                     ' flags every column that the group's rows name.
-                    If Not row("Table_Name") = TabelName Then
-                        TabelName = row("Table_Name")
+                    If Not row("Table_Name") = tableName Then
+                        tableName = row("Table_Name")
 
                         ' If the table is already listed from the table search, reuse its node and
                         ' flag it and its matching columns as data.
@@ -271,7 +271,7 @@ Namespace UserControls.ObjectTree
                             tblNode.Populate()
                             ' Every child of a TableNode built in this class is a ColumnNode.
                             For Each colNode In tblNode.Nodes
-                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = TabelName AndAlso r("Column_Name") = colNode.DataRow("Column_Name")) Then
+                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = tableName AndAlso r("Column_Name") = colNode.DataRow("Column_Name")) Then
                                     colNode.IsData = True
                                     colNode.Populate()
                                 End If
@@ -293,7 +293,7 @@ Namespace UserControls.ObjectTree
                                 colNode.Name = columnRow("column_name")
                                 colNode.SearchCriteria = SearchCriteria
                                 colNode.DataRow = columnRow
-                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = TabelName AndAlso r("Column_Name") = columnRow("column_name")) Then
+                                If dt.Rows.Cast(Of DataRow).Any(Function(r) r("Table_Name") = tableName AndAlso r("Column_Name") = columnRow("column_name")) Then
                                     colNode.IsData = True
                                 End If
                                 colNode.Populate()

@@ -2,16 +2,16 @@ Namespace UserControls.ObjectTree
     Public Class TableNode
         Inherits Node
 
-        Private _TableStrcuture As DataTable
+        Private _TableStructure As DataTable
         Private _IsData As Boolean = False
 
-        Public Property TableStrcuture() As DataTable
+        Public Property TableStructure() As DataTable
             Get
-                Return _TableStrcuture
+                Return _TableStructure
             End Get
 
             Set(ByVal value As DataTable)
-                _TableStrcuture = value
+                _TableStructure = value
             End Set
         End Property
 
