@@ -4,7 +4,7 @@ Public Class frmAbout
 
 #Region " FORM "
 
-   Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+   Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
       ' Set the title of the form.
       Dim applicationTitle As String
       ' An empty assembly title falls back to the assembly file name without its extension.
@@ -34,7 +34,7 @@ Public Class frmAbout
       Me.Close()
    End Sub
 
-   Private Sub lblSupport_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelCompanyName.LinkClicked
+   Private Sub LabelCompanyName_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LabelCompanyName.LinkClicked
       ' The company name text is handed to the shell, so it opens only when CompanyName holds a
       ' URL or openable path.
       System.Diagnostics.Process.Start(LabelCompanyName.Text)

@@ -92,9 +92,9 @@ Public Class frmConnectionStringEdit
         ' An edited connection loaded the remembered servers in the ConnectionString setter.
         If _ConnectionString = String.Empty Then cmbDatasource.LoadData()
     End Sub
-    Private Sub frmEditConnectionString_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmConnectionStringEdit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
     End Sub
-    Private Sub btnApply_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
         Dim res As String = ValidateConnectionString()
         If res.Length > 0 Then
             MsgBox(res, MsgBoxStyle.Critical)

@@ -46,7 +46,7 @@ Public Class frmConnectionStringMaintenance
         dgvConnectionStrings.Columns(4).Visible = False
     End Sub
 
-    Private Sub frmSelectConnectionString_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmConnectionStringMaintenance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         btnSelect.Visible = _SelectMode
         RefreshForm()
     End Sub

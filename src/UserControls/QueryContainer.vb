@@ -314,14 +314,14 @@ Public Class QueryContainer
     Private Sub Me_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         HandleKey(e)
     End Sub
-    Private Sub txt_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtError.KeyDown
+    Private Sub txtError_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtError.KeyDown
         HandleKey(e)
     End Sub
     Private Sub grdResult_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdResult.DataError
         ' Cancel the error so that cells the grid cannot display do not interrupt the user.
         e.Cancel = True
     End Sub
-    Private Sub grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdResult.KeyDown
+    Private Sub grdResult_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdResult.KeyDown
         HandleKey(e)
     End Sub
     Private Sub QueryContainer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

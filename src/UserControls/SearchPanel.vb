@@ -79,15 +79,15 @@ Public Class SearchPanel
         Me.Refresh()
     End Sub
 
-    Private Sub ucSearchPanel_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub SearchPanel_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Me.Load_Lookups()
     End Sub
 
-    Private Sub ucSearchPanel_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
+    Private Sub SearchPanel_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Resize
         ' The height is forced on every resize, so only the width follows the parent.
         Me.Height = 88
     End Sub
-    Private Sub cmbSearch_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSearchText.Enter
+    Private Sub cmbSearchText_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbSearchText.Enter
         Me.EnterSearchText()
     End Sub
 
@@ -99,7 +99,7 @@ Public Class SearchPanel
         End If
     End Sub
 
-    Private Sub cmbSearch_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbSearchText.MouseClick
+    Private Sub cmbSearchText_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles cmbSearchText.MouseClick
         Me.EnterSearchText()
     End Sub
 

@@ -105,7 +105,7 @@ Public Class QueryPageTests
         Using container.FindForm()
             ' The focus inside the page that goes.
             Control(Of DataGridView)(container, "grdResult").Focus()
-            Raise(container, "grd_KeyDown", New KeyEventArgs(Keys.Escape))
+            Raise(container, "grdResult_KeyDown", New KeyEventArgs(Keys.Escape))
             Assert.Equal(0, pages.TabCount)
             page.Dispose()
         End Using
