@@ -131,7 +131,7 @@ Public Class TemplateCollection
           ' line of generated code.
           builder.Append("dc = New DataColumn(""" + dr("COLUMN_NAME") + """)")
           ' Here GetColumnVBType receives the SQL DATA_TYPE text from the schema row.
-          builder.Append(" : dc.DataType = GetType(" & DBInformation.GetColumnVBType(CType(dr("DATA_TYPE"), String)) & ")")
+          builder.Append(" : dc.DataType = GetType(" & DBInformation.GetColumnVBType(dr("DATA_TYPE")) & ")")
           builder.Append(" : dt.Columns.Add(dc)")
           builder.AppendLine()
         Next

@@ -219,7 +219,7 @@ Public Class frmConnectionStringEdit
         ' entering the box again for the same server does not reconnect. The server is recorded
         ' even when loading failed.
         If Not (String.IsNullOrEmpty(pLastLoadedServer)) _
-        AndAlso CStr(pLastLoadedServer.Trim.ToLower) = CStr(Me.cmbDatasource.Text.Trim.ToLower) Then
+        AndAlso pLastLoadedServer.Trim.ToLower = Me.cmbDatasource.Text.Trim.ToLower Then
             Exit Sub
         End If
         GetInitialCatalogs()

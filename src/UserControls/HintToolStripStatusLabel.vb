@@ -7,7 +7,7 @@ Public Class HintToolStripStatusLabel
     Inherits ToolStripStatusLabel
     ' A Windows Forms timer ticks on the UI thread: under Mono, DrawText's DoEvents on a thread of
     ' its own races the UI thread for the X display and freezes the program.
-    Private Timer_Move As New Windows.Forms.Timer
+    Private Timer_Move As Windows.Forms.Timer
 
     Public Sub New()
         Timer_Move = New Windows.Forms.Timer
@@ -65,11 +65,10 @@ Public Class HintToolStripStatusLabel
             End If
         Catch ex As Exception
             Timer_Move.[Stop]()
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, Current_Index.ToString & " " & _HintCollection.Count.ToString)
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Current_Index.ToString & " " & _HintCollection.Count.ToString)
         End Try
     End Sub
 
-    Private Delegate Sub dlgSetText(ByVal txt As String) 'set the text of the status label '
     Private Sub SetText(ByVal txt As String)
         Me.Text = txt
     End Sub

@@ -246,7 +246,7 @@ Public Class QueryContainer
 
         ' Index is -1 when nothing matches: nothing is marked, and the caret stays where it was.
         If Index >= 0 Then
-            Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+            Dim m As New TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
             txtQuery.Document.MarkerStrategy.AddMarker(m)
 
             'Save mark to list
@@ -270,7 +270,7 @@ Public Class QueryContainer
 
 
         If Index >= 0 Then
-            Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+            Dim m As New TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
             txtQuery.Document.MarkerStrategy.AddMarker(m)
 
             'Save mark to list
@@ -285,7 +285,6 @@ Public Class QueryContainer
     Private Sub tsbHighlightAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbHighlightAll.Click
         ClearSearchResult()
 
-        Dim CaretPos As TextLocation = Me.txtQuery.ActiveTextAreaControl.Caret.Position
         Dim Index As Integer = 0
         Dim SearchString As String = tssSearchText.Text
 
@@ -296,7 +295,7 @@ Public Class QueryContainer
 
             ' Nothing is marked when the text does not occur (Index -1).
             If Index >= 0 Then
-                Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+                Dim m As New TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
                 txtQuery.Document.MarkerStrategy.AddMarker(m)
 
                 'Save mark to list
@@ -450,7 +449,6 @@ Public Class QueryContainer
             Dim SearchString As String = strSearch
             tssSearchText.Text = SearchString
 
-            Dim CaretPos As TextLocation = Me.txtQuery.ActiveTextAreaControl.Caret.Position
             Dim Index As Integer = 0
 
             Index = GetIndex(SearchString, Index, True)
@@ -458,7 +456,7 @@ Public Class QueryContainer
             Do
 
                 If Index >= 0 Then
-                    Dim m As New UIControls.TextEditor.Document.TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
+                    Dim m As New TextMarker(Index, SearchString.Length, TextMarkerType.SolidBlock, Color.LightGreen)
                     txtQuery.Document.MarkerStrategy.AddMarker(m)
 
                     'Save mark to list

@@ -249,7 +249,6 @@ Namespace UserControls.ObjectTree
             Me.SelectedImageKey = "TableSection"
 
             Dim dt = DatabaseInformation.SearchData(SearchCriteria)
-            Dim tableStructureDT As DataTable = Nothing
 
             If Not dt Is Nothing Then
                 Dim row As DataRow = Nothing

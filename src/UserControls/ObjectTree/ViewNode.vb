@@ -2,7 +2,6 @@ Namespace UserControls.ObjectTree
 
     Public Class ViewNode
         Inherits Node
-        Private _datatable As DataTable
 
         ''' <summary>
         ''' Unlike tables and procedures, the text is the raw Name without FixName.
