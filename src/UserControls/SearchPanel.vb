@@ -14,10 +14,10 @@ Public Class SearchPanel
     Public Function GetSearchCriteria() As BusinessLogic.SearchCriteria
         Dim row As CriteriaRow
 
-        ' Index 0 is the String search type, which builds fresh criteria with a single row on
-        ' every call. The Criteria type reuses _SearchCriteria, which the criteria dialog in
-        ' EnterSearchText must have set first.
-        If Me.cmbSearchType.SelectedIndex = 0 Then
+        ' The String search type builds fresh criteria with a single row on every call. The
+        ' Criteria type reuses _SearchCriteria, which the criteria dialog in EnterSearchText must
+        ' have set first.
+        If Me.cmbSearchType.SelectedIndex = SearchTypes.String Then
             _SearchCriteria = New BusinessLogic.SearchCriteria()
             row = New CriteriaRow()
             ' The selected index is cast straight to SearchConditions, so the combo items must
