@@ -136,11 +136,11 @@ Public Class frmConnectionStringEdit
                     ' Connects without an initial catalog, so the database list can be read even
                     ' when the typed database does not exist. Using closes the connection when the
                     ' list cannot be read, too.
-                    Using csb As SqlConnection = New SqlConnection(Me.ConnectionString(False))
-                        csb.Open()
+                    Using cnn As SqlConnection = New SqlConnection(Me.ConnectionString(False))
+                        cnn.Open()
                         cmbInitialCatalog.Items.Clear()
                         cmbInitialCatalog.Sorted = True
-                        For Each dr As DataRow In csb.GetSchema("Databases").Rows
+                        For Each dr As DataRow In cnn.GetSchema("Databases").Rows
                             cmbInitialCatalog.Items.Add(dr("database_name"))
                         Next
                     End Using
