@@ -159,7 +159,7 @@ Public Class frmNavigator
         mnuDataSetCodeWithData.Visible = isTable
         mnuClassWithParameters.Visible = isProcedure
         mnuClassWithDataRow.Visible = isProcedure
-        mnuMatchingRows.Visible = isTable AndAlso CBool(CType(oNode, TableNode).IsData)
+        mnuMatchingRows.Visible = isTable AndAlso CType(oNode, TableNode).IsData
         e.Cancel = Not (isTable OrElse isProcedure OrElse isFunction OrElse isView OrElse isColumn)
     End Sub
 

@@ -68,7 +68,7 @@ Public Class SearchTests
 
         Assert.Single(tree.Nodes)
         Dim products As TableNode = CType(tree.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Name = "Products"), TableNode)
-        Assert.True(CBool(products.IsData))
+        Assert.True(products.IsData)
         Assert.Equal("TableData", products.ImageKey)
         ' Blue Teapot's name and Tea Towel's notes: two columns of one table.
         Assert.Equal("ColumnData", products.Nodes("ProductName").ImageKey)

@@ -30,11 +30,11 @@ Public Class ColumnNode
             End If
         End Get
     End Property
-    Public Property IsData() As String
+    Public Property IsData() As Boolean
         Get
             Return _IsData
         End Get
-        Set(ByVal value As String)
+        Set(ByVal value As Boolean)
             _IsData = value
         End Set
     End Property
@@ -58,7 +58,7 @@ Public Class ColumnNode
         Text = _DataRow("Column_Name") + " (" + _DataRow("Data_Type") + ")" + Format
         ' A nonzero IS_PRIMARYKEY always gets the key icon, whatever IsData says.
         If _DataRow("IS_PRIMARYKEY") = 0 Then
-            If IsData = True Then
+            If IsData Then
                 ImageKey = "ColumnData"
                 SelectedImageKey = "ColumnData"
             Else

@@ -15,15 +15,12 @@ Namespace UserControls.ObjectTree
             End Set
         End Property
 
-        ''' <summary>
-        ''' The value is stored as a Boolean; assigning a String goes through implicit conversion.
-        ''' </summary>
-        Public Property IsData() As String
+        Public Property IsData() As Boolean
             Get
                 Return _IsData
             End Get
 
-            Set(ByVal value As String)
+            Set(ByVal value As Boolean)
                 _IsData = value
             End Set
         End Property
